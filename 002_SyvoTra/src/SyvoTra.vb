@@ -41,6 +41,18 @@ Module SyvoTra
         Public iImage As Integer
     End Structure
 
+    Public Structure OSVERSIONINFO
+        Public dwOSVersionInfoSize As Integer
+        Public dwMajorVersion As Integer
+        Public dwMinorVersion As Integer
+        Public dwBuildNumber As Integer
+        Public dwPlatformId As Integer
+        <VBFixedString(128), System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.ByValTStr, SizeConst:=128)> Public szCSDVersion As String
+    End Structure
+    Public Const VER_PLATFORM_WIN32_WINDOWS As Integer = 1
+    Public Const VER_PLATFORM_WIN32_NT As Integer = 2
+    Public Declare Function GetVersionEx Lib "kernel32" Alias "GetVersionExA" (ByRef lpVersionInformation As OSVERSIONINFO) As Integer
+
     Public Declare Sub midiOutReset Lib "winmm.dll" (ByVal uDeviceID As Integer)
 
     Public Declare Function waveOutRestart Lib "winmm.dll" (ByVal uDeviceID As Integer) As Integer

@@ -678,12 +678,12 @@ Partial Public Class SyvoTraNew
 
     Private Sub LightRX()
         Blinker.Interval = 80
-        RxLED.BackColor = System.Drawing.ColorTranslator.FromOle(vbRed)
+        RxLED.BackColor = System.Drawing.ColorTranslator.FromOle(RED)
     End Sub
 
     Private Sub LightTX()
         Blinker.Interval = 80
-        TxLED.BackColor = System.Drawing.ColorTranslator.FromOle(vbRed)
+        TxLED.BackColor = System.Drawing.ColorTranslator.FromOle(RED)
     End Sub
 
     Private Sub GetResult(ByRef tot As Integer)

@@ -4,7 +4,6 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 Imports System.IO
-Imports System.String
 Imports System.Text
 Partial Friend Class DRADEREX_Term
 	Inherits System.Windows.Forms.Form

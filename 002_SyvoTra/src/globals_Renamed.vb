@@ -4,6 +4,9 @@ Module globals_Renamed
     Public Variables As Object
 	Public time As Integer
 	Public RslTimer As Integer
+	Public Echo As String
+	Public Changed As Boolean
+	Public SecurityActive As String
 	' Misc Constants  (Settings for form colors)
 	Public Const WHITE As Integer = &HFFFFFF
 	''' <summary>
