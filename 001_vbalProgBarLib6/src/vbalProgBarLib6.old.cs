@@ -227,6 +227,8 @@ namespace vbalProgBarLib6
 	[ComImport, Guid("3F548AAD-127C-42FC-943C-BA497AAC4AE2"), TypeLibType(32), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("vbalProgBarLib6.__vbalProgressBar\0\0")]
 	public class vbalProgressBarClass : _vbalProgressBar, vbalProgressBar, __vbalProgressBar_Event
 	{
+		public virtual extern event __vbalProgressBar_DrawEventHandler Draw;
+
 		[SpecialName, MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(1745027080)]
 		[return: ComAliasName("stdole.OLE_COLOR")]
 		public virtual extern uint get_BackColor();
