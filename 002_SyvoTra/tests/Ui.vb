@@ -1,0 +1,141 @@
+Imports System.Reflection
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+Imports Microsoft.VisualBasic.ApplicationServices
+
+''' <summary>
+''' Runs every test's window work on one thread with a message loop, as the program has it (the
+''' forms' default instances belong to the thread that makes them), and answers modal windows
+''' from a timer on that thread.
+''' </summary>
+Friend Module Ui
+    Private Host As Control
+    Private WithEvents Watcher As System.Windows.Forms.Timer
+    Private ReadOnly Handlers As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
+    ''' <summary>The text of every message box shown, answered by the next of Answers, else OK.</summary>
+    Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Answers As New Queue(Of DialogResult)
+
+    Public Sub Run(ByVal Work As Action)
+        SyncLock Handlers
+            If Host Is Nothing Then
+                Dim Ready As New ManualResetEvent(False)
+                Dim T As New Thread(Sub()
+                                        Host = New Control()
+                                        Host.CreateControl()
+                                        Watcher = New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+                                        Ready.Set()
+                                        Application.Run()
+                                    End Sub) With {.IsBackground = True}
+                T.SetApartmentState(ApartmentState.STA)
+                T.Start()
+                Ready.WaitOne()
+            End If
+        End SyncLock
+        Dim Failure As ExceptionDispatchInfo = Nothing
+        Host.Invoke(Sub()
+                        Messages.Clear()
+                        Answers.Clear()
+                        Handlers.Clear()
+                        Try
+                            Work()
+                        Catch Ex As Exception
+                            Failure = ExceptionDispatchInfo.Capture(Ex)
+                        End Try
+                    End Sub)
+        If Failure IsNot Nothing Then Failure.Throw()
+    End Sub
+
+    ''' <summary>Pumps the message loop until the condition holds, failing after Seconds.</summary>
+    Public Sub WaitFor(ByVal Condition As Func(Of Boolean), Optional ByVal Seconds As Double = 20)
+        Dim Until As Date = Now.AddSeconds(Seconds)
+        Do Until Condition()
+            If Now > Until Then Throw New TimeoutException("condition not met in " & Seconds & " s")
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+    End Sub
+
+    Public Sub Pump(ByVal Seconds As Double)
+        Dim Until As Date = Now.AddSeconds(Seconds)
+        Do While Now < Until
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+    End Sub
+
+    ''' <summary>Runs Answer on the next shown modal window that Match picks.</summary>
+    Public Sub OnModal(ByVal Match As Func(Of Form, Boolean), ByVal Answer As Action(Of Form))
+        Handlers.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Match, Answer))
+    End Sub
+
+    ''' <summary>Answers a common dialog's next showing: Prepare works on the dialog, then OK (or Cancel).</summary>
+    Public Sub OnDialog(ByVal Dialog As CommonDialog, ByVal Prepare As Action, Optional ByVal Ok As Boolean = True)
+        OnModal(Function(F) F Is Field(Dialog, "form"),
+                Sub(F)
+                    Prepare()
+                    Dim ButtonName As String = If(Ok, If(TypeOf Dialog Is FileDialog, "openSaveButton", "okButton"), "cancelButton")
+                    CType(Field(Dialog, ButtonName), Button).PerformClick()
+                End Sub)
+    End Sub
+
+    ''' <summary>Answers a file dialog with a path typed into its name box.</summary>
+    Public Sub OnFileDialog(ByVal Dialog As FileDialog, ByVal Path As String)
+        OnDialog(Dialog, Sub() CType(Field(Dialog, "fileNameComboBox"), ComboBox).Text = Path, Path <> "")
+    End Sub
+
+    Public Function Field(ByVal Owner As Object, ByVal Name As String) As Object
+        Dim T As Type = Owner.GetType()
+        Do
+            Dim F As FieldInfo = T.GetField(Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+            If F IsNot Nothing Then Return F.GetValue(Owner)
+            T = T.BaseType
+        Loop
+    End Function
+
+    Private Sub Watcher_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Watcher.Tick
+        For Each F As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not F.Visible Then Continue For
+            Dim Handler = Handlers.FirstOrDefault(Function(H) H.Key(F))
+            If Handler.Value IsNot Nothing Then
+                Handlers.Remove(Handler)
+                Handler.Value.Invoke(F)
+            ElseIf F.GetType().Name = "MessageBoxForm" Then
+                Messages.Add(CStr(Field(F, "msgbox_text")))
+                F.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>A key pressed in a control, raised as the control raises it.</summary>
+    Public Sub PressKey(ByVal Target As Control, ByVal Key As Keys)
+        Invoke(Target, "OnKeyDown", New KeyEventArgs(Key))
+    End Sub
+
+    Public Sub TypeText(ByVal Target As Control, ByVal Text As String)
+        For Each C As Char In Text
+            Invoke(Target, "OnKeyPress", New KeyPressEventArgs(C))
+        Next
+    End Sub
+
+    Private Sub Invoke(ByVal Target As Control, ByVal Name As String, ByVal Args As EventArgs)
+        GetType(Control).GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Target, New Object() {Args})
+    End Sub
+
+    ''' <summary>The main form, created as the program's MyApplication creates it, and shown.</summary>
+    Public Function StartMainForm(Optional ByVal Fresh As Boolean = True) As DRADEREX_Term
+        If Fresh Then
+            Try
+                DeleteSetting("DRADEREX Terminal")
+            Catch
+            End Try
+        End If
+        Dim App As Object = Activator.CreateInstance(GetType(DRADEREX_Term).Assembly.GetType("SyvoTra.My.MyApplication"), True)
+        Dim Base As Type = GetType(WindowsFormsApplicationBase)
+        Base.GetMethod("OnCreateMainForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(App, Nothing)
+        Dim Main As DRADEREX_Term = Base.GetProperty("MainForm", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(App)
+        Main.Show()
+        WaitFor(Function() Main.Status.Text.EndsWith("Found") And Main.Term.Text.EndsWith("Ready" & vbCrLf))
+        Return Main
+    End Function
+End Module
