@@ -27,6 +27,7 @@ Partial Class DRADEREX_Term
 	Public WithEvents mFile As System.Windows.Forms.ToolStripMenuItem
 	Public WithEvents MOpen As System.Windows.Forms.ToolStripMenuItem
 	Public WithEvents MSettings As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents MLearn As System.Windows.Forms.ToolStripMenuItem
 	Public WithEvents Mfonts As System.Windows.Forms.ToolStripMenuItem
 	Public WithEvents MBar1 As System.Windows.Forms.ToolStripSeparator
 	Public WithEvents MPort As System.Windows.Forms.ToolStripMenuItem
@@ -88,6 +89,7 @@ Partial Class DRADEREX_Term
         Me.MPort = New System.Windows.Forms.ToolStripMenuItem
         Me.MOpen = New System.Windows.Forms.ToolStripMenuItem
         Me.MSettings = New System.Windows.Forms.ToolStripMenuItem
+        Me.MLearn = New System.Windows.Forms.ToolStripMenuItem
         Me.Mfonts = New System.Windows.Forms.ToolStripMenuItem
         Me.MBar1 = New System.Windows.Forms.ToolStripSeparator
         Me.mabout = New System.Windows.Forms.ToolStripMenuItem
@@ -290,7 +292,7 @@ Partial Class DRADEREX_Term
         '
         'MPort
         '
-        Me.MPort.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MOpen, Me.MSettings, Me.Mfonts, Me.MBar1})
+        Me.MPort.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MOpen, Me.MSettings, Me.MLearn, Me.Mfonts, Me.MBar1})
         Me.MPort.Name = "MPort"
         Me.MPort.Size = New System.Drawing.Size(72, 20)
         Me.MPort.Text = "&Configure"
@@ -306,6 +308,12 @@ Partial Class DRADEREX_Term
         Me.MSettings.Name = "MSettings"
         Me.MSettings.Size = New System.Drawing.Size(159, 22)
         Me.MSettings.Text = "& COM Settings..."
+        '
+        'MLearn
+        '
+        Me.MLearn.Name = "MLearn"
+        Me.MLearn.Size = New System.Drawing.Size(159, 22)
+        Me.MLearn.Text = "& Learn"
         '
         'Mfonts
         '

@@ -1059,7 +1059,7 @@ Partial Friend Class DRADEREX_Term
 
 
     End Sub
-    Public Sub MLearn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub MLearn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MLearn.Click
         Xmit("P128" & Chr(13))
         Xmit(Mid(SMC24Cmds, 1, 1))
         Wait(5)

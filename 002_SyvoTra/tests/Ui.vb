@@ -3,6 +3,8 @@ Imports System.Runtime.ExceptionServices
 Imports System.Threading
 Imports Microsoft.VisualBasic.ApplicationServices
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Runs every test's window work on one thread with a message loop, as the program has it (the
 ''' forms' default instances belong to the thread that makes them), and answers modal windows
@@ -11,7 +13,7 @@ Imports Microsoft.VisualBasic.ApplicationServices
 Friend Module Ui
     Private Host As Control
     Private WithEvents Watcher As System.Windows.Forms.Timer
-    Private ReadOnly Handlers As New List(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
+    Private ReadOnly Handlers As New List(Of Handler)
     ''' <summary>The text of every message box shown, answered by the next of Answers, else OK.</summary>
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Answers As New Queue(Of DialogResult)
@@ -66,7 +68,7 @@ Friend Module Ui
 
     ''' <summary>Runs Answer on the next shown modal window that Match picks.</summary>
     Public Sub OnModal(ByVal Match As Func(Of Form, Boolean), ByVal Answer As Action(Of Form))
-        Handlers.Add(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Match, Answer))
+        Handlers.Add(New Handler With {.Match = Match, .Answer = Answer})
     End Sub
 
     ''' <summary>Answers a common dialog's next showing: Prepare works on the dialog, then OK (or Cancel).</summary>
@@ -79,9 +81,13 @@ Friend Module Ui
                 End Sub)
     End Sub
 
-    ''' <summary>Answers a file dialog with a path typed into its name box.</summary>
+    ''' <summary>Answers a file dialog with a path chosen, or Cancel for an empty one.</summary>
     Public Sub OnFileDialog(ByVal Dialog As FileDialog, ByVal Path As String)
-        OnDialog(Dialog, Sub() CType(Field(Dialog, "fileNameComboBox"), ComboBox).Text = Path, Path <> "")
+        OnModal(Function(F) F Is Field(Dialog, "form"),
+                Sub(F)
+                    Dialog.FileName = Path
+                    F.DialogResult = If(Path <> "", DialogResult.OK, DialogResult.Cancel)
+                End Sub)
     End Sub
 
     Public Function Field(ByVal Owner As Object, ByVal Name As String) As Object
@@ -93,19 +99,37 @@ Friend Module Ui
         Loop
     End Function
 
+    ''' <summary>
+    ''' Answers the message boxes first; then each handler's window, again a second later while
+    ''' that window stays open (a click that a message box took is repeated).
+    ''' </summary>
     Private Sub Watcher_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Watcher.Tick
-        For Each F As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If Not F.Visible Then Continue For
-            Dim Handler = Handlers.FirstOrDefault(Function(H) H.Key(F))
-            If Handler.Value IsNot Nothing Then
-                Handlers.Remove(Handler)
-                Handler.Value.Invoke(F)
-            ElseIf F.GetType().Name = "MessageBoxForm" Then
-                Messages.Add(CStr(Field(F, "msgbox_text")))
-                F.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+        Dim Shown As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(F) F.Visible).ToList()
+        For Each F As Form In Shown.Where(Function(Box) Box.GetType().Name = "MessageBoxForm")
+            Messages.Add(CStr(Field(F, "msgbox_text")))
+            F.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
+            Return
+        Next
+        Handlers.RemoveAll(Function(H) H.Window IsNot Nothing AndAlso Not Shown.Contains(H.Window))
+        For Each H As Handler In Handlers
+            If H.Window Is Nothing Then
+                H.Window = Shown.FirstOrDefault(H.Match)
+                If H.Window Is Nothing Then Continue For
+            ElseIf Now < H.Fired.AddSeconds(1) Then
+                Continue For
             End If
+            H.Fired = Now
+            Host.BeginInvoke(H.Answer, H.Window)
+            Return
         Next
     End Sub
+
+    Private Class Handler
+        Public Match As Func(Of Form, Boolean)
+        Public Answer As Action(Of Form)
+        Public Window As Form
+        Public Fired As Date
+    End Class
 
     ''' <summary>A key pressed in a control, raised as the control raises it.</summary>
     Public Sub PressKey(ByVal Target As Control, ByVal Key As Keys)
@@ -121,6 +145,37 @@ Friend Module Ui
     Private Sub Invoke(ByVal Target As Control, ByVal Name As String, ByVal Args As EventArgs)
         GetType(Control).GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Target, New Object() {Args})
     End Sub
+
+    ''' <summary>Runs Work once, Seconds from now, on the window thread (a running exchange pumps it).</summary>
+    Public Sub After(ByVal Seconds As Double, ByVal Work As Action)
+        Dim Once As New System.Windows.Forms.Timer With {.Interval = CInt(Seconds * 1000)}
+        AddHandler Once.Tick, Sub()
+                                  Once.Dispose()
+                                  Work()
+                              End Sub
+        Once.Start()
+    End Sub
+
+    ''' <summary>The main window started on the device stand-in with these arguments, closed after Work.</summary>
+    Public Sub WithTerminal(ByVal Device As String, ByVal Work As Action(Of DRADEREX_Term, DeviceLine))
+        Using Line As New DeviceLine(Device.Split(" "c))
+            Run(Sub()
+                    Dim Main As DRADEREX_Term = StartMainForm()
+                    Try
+                        Work(Main, Line)
+                    Finally
+                        Main.Close()
+                    End Try
+                End Sub)
+        End Using
+    End Sub
+
+    ''' <summary>The program's default instance of a form (My.Forms), as its own code reaches it.</summary>
+    Public Function Instance(Of T As Form)() As T
+        Dim MyProject As Type = GetType(DRADEREX_Term).Assembly.GetType("SyvoTra.My.MyProject")
+        Dim Forms As Object = MyProject.GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
+        Return Forms.GetType().GetProperty(GetType(T).Name).GetValue(Forms)
+    End Function
 
     ''' <summary>The main form, created as the program's MyApplication creates it, and shown.</summary>
     Public Function StartMainForm(Optional ByVal Fresh As Boolean = True) As DRADEREX_Term

@@ -1,0 +1,278 @@
+Imports System.IO
+
+''' <summary>The terminal window's jobs, each from its own menu item, button or key, on the device stand-in.</summary>
+Public Class TerminalTests
+
+    Private Shared Sub Scan(ByVal Main As DRADEREX_Term)
+        Main.PartyButton.PerformClick()
+        Assert.Equal("Party Line Mode", Main.Mode.Text)
+    End Sub
+
+    <Fact>
+    Public Sub TypedKeysGoToThePortAndTheAnswerIsShown()
+        Ui.WithTerminal("none A=25",
+            Sub(Main, Line)
+                Ui.TypeText(Main.Term, "X1" & ChrW(8) & "0" & vbCr)
+                Ui.WaitFor(Function() Main.Term.Text.EndsWith("25" & vbCrLf))
+                Assert.EndsWith(" Ready" & vbCrLf & "X0" & vbCrLf & "25" & vbCrLf, Main.Term.Text)
+                Assert.Contains("X0", Line.Commands)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ClearScreenButtonAndF4EmptyTheTerminal()
+        Ui.WithTerminal("none A=25",
+            Sub(Main, Line)
+                Main.ClearScreenbutton.PerformClick()
+                Assert.Equal("", Main.Term.Text)
+                Ui.TypeText(Main.Term, "X0" & vbCr)
+                Ui.WaitFor(Function() Main.Term.Text.Contains("25"))
+                Ui.PressKey(Main.Term, Keys.F4)
+                Assert.Equal("", Main.Term.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ResetButtonF8AndCtrlCLeaveThePartyLine()
+        Ui.WithTerminal("sin10 A=25",
+            Sub(Main, Line)
+                Scan(Main)
+                Main.Reset_Renamed.PerformClick()
+                Assert.Equal("Dumb Terminal Mode", Main.Mode.Text)
+                Assert.Equal("SIN-10 was Found", Main.Status.Text)
+                Scan(Main)
+                Ui.TypeText(Main.Term, ChrW(3))
+                Ui.WaitFor(Function() Main.Mode.Text = "Dumb Terminal Mode")
+                Scan(Main)
+                Ui.PressKey(Main.Term, Keys.F8)
+                Assert.Equal("Dumb Terminal Mode", Main.Mode.Text)
+            End Sub)
+    End Sub
+
+    <Theory>
+    <InlineData(27)>
+    <InlineData(Keys.F8)>
+    Public Sub EscapeAndF8AbortARunningDownload(ByVal Key As Integer)
+        Ui.WithTerminal("sin11 A=25",
+            Sub(Main, Line)
+                Scan(Main)
+                Dim Commands As String = Path.Combine(Line.Folder, "long.smc")
+                File.WriteAllLines(Commands, Enumerable.Repeat("V 1", 400))
+                Ui.OnFileDialog(Main.OpenSMCOpen, Commands)
+                Ui.After(1, Sub() If Key = 27 Then Ui.TypeText(Main.Term, ChrW(27)) Else Ui.PressKey(Main.Term, Keys.F8))
+                Main.mDownLoad.PerformClick()
+                Assert.Equal(" Download INcomplete", Ui.Messages.Last())
+                Assert.InRange(Line.Commands.Split(vbLf).Count(Function(L) L = "AV 1"), 1, 399)
+            End Sub)
+    End Sub
+
+    <Theory>
+    <InlineData("sin10", "&P1")>
+    <InlineData("sin11", "&")>
+    Public Sub PartyScanFindsTheAxesAndMapsTheirModels(ByVal Adapter As String, ByVal ScanCommand As String)
+        Ui.WithTerminal(Adapter & " B=41 A=25",
+            Sub(Main, Line)
+                Main.PartyButton.PerformClick()
+                Assert.Contains(ScanCommand & vbLf, Line.Commands.Replace(vbCr, ""))
+                Assert.Contains("Axis A= SMC-25" & vbCrLf & "Axis B= IBC-400 " & vbCrLf, Main.Term.Text)
+                Assert.Equal("Party Line Mode", Main.Mode.Text)
+                Assert.EndsWith("(SIN-" & Adapter.Substring(3) & ") Party Line  A= SMC-25", Main.Text)
+                Ui.WaitFor(Function() Main.Term.BackColor = Drawing.ColorTranslator.FromOle(-2147483646))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Sin11RecallTakesTheStoredNames()
+        Ui.WithTerminal("sin11recall A=25 C=44",
+            Sub(Main, Line)
+                Main.RecallSin11.PerformClick()
+                Assert.Contains("$", Line.Commands)
+                Assert.Contains("Axis A= SMC-25" & vbCrLf & "Axis C= MSTEP-3 " & vbCrLf, Main.Term.Text)
+                Assert.Equal("Party Line Mode", Main.Mode.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Sin8ScanPollsEveryName()
+        Ui.WithTerminal("sin8 A=25 b=26",
+            Sub(Main, Line)
+                Main.StartSIN8_button.PerformClick()
+                Assert.Contains("Axis A= SMC-25" & vbCrLf & "Axis b= SMC-26" & vbCrLf, Main.Term.Text)
+                Assert.Equal("Party Line Mode", Main.Mode.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Sin9DaisyScanFindsOneAxis()
+        Ui.WithTerminal("sin9 A=27",
+            Sub(Main, Line)
+                Main.StartSIN9_button.PerformClick()
+                Assert.Contains("Axis A= SMC-27" & vbCrLf, Main.Term.Text)
+                Assert.EndsWith("(SIN-9) Party Line  A= SMC-27", Main.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UpAndDownSwitchTheWorkingAxisAndWrap()
+        Ui.WithTerminal("sin11 A=25 B=41",
+            Sub(Main, Line)
+                Scan(Main)
+                Ui.PressKey(Main.Term, Keys.Up)
+                Assert.Equal("New Working Axis = B" & vbCrLf, Main.Term.Text)
+                Assert.EndsWith("B= IBC-400 ", Main.Text)
+                Ui.PressKey(Main.Term, Keys.Up)
+                Assert.EndsWith("A= SMC-25", Main.Text)
+                Ui.PressKey(Main.Term, Keys.Down)
+                Assert.Equal("New Working Axis = B" & vbCrLf, Main.Term.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DownloadOnAPartyLineSendsEachLineToItsAxis()
+        Ui.WithTerminal("sin11 A=25 B=41",
+            Sub(Main, Line)
+                Scan(Main)
+                Dim Commands As String = Path.Combine(Line.Folder, "move.smc")
+                File.WriteAllLines(Commands, {"' a remark", "V 1000 'speed", "Axis B", "D" & vbTab & "200", "Axis A", "V1O"})
+                Ui.OnFileDialog(Main.OpenSMCOpen, Commands)
+                Main.mDownLoad.PerformClick()
+                Assert.Contains("AV 1000" & vbLf & "BD 200" & vbLf, Line.Commands)
+                Assert.Equal({"ERROR unexpected character found in dataV1O", " Download INcomplete"}, Ui.Messages)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DownloadInDumbTerminalModeAwaitsEachEcho()
+        Ui.WithTerminal("none A=25",
+            Sub(Main, Line)
+                Dim Commands As String = Path.Combine(Line.Folder, "plain.smc")
+                File.WriteAllLines(Commands, {"X0", "V 50"})
+                Ui.OnFileDialog(Main.OpenSMCOpen, Commands)
+                Main.mDownLoad.PerformClick()
+                Assert.Contains("X0" & vbLf & "V 50" & vbLf, Line.Commands)
+                Assert.Equal({" Download Complete"}, Ui.Messages)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditFileOpensTheEditor()
+        Ui.WithTerminal("none A=25",
+            Sub(Main, Line)
+                Main.Medit_file.PerformClick()
+                Assert.True(Ui.Instance(Of Aeditor).Visible)
+                Ui.Instance(Of Aeditor).Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ReadAllNvListsTheWorkingAxisIntoTheEditor()
+        Ui.WithTerminal("sin11 A=25",
+            Sub(Main, Line)
+                Main.Mgetnv.PerformClick()
+                Assert.Equal({"Must be in Party Line"}, Ui.Messages)
+                Scan(Main)
+                Main.uutX("\517 3")
+                Ui.Answers.Enqueue(DialogResult.Yes)
+                Main.Mgetnv.PerformClick()
+                Dim Image As String() = Ui.Instance(Of Aeditor).Editor.Text.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+                Assert.StartsWith("'A= SMC-25 Date: ", Image(0))
+                Assert.Equal({"\0 255", "\255 255", "\517 3"}, {Image(1), Image(256), Image(257)})
+                Assert.Equal(258, Image.Length)
+                Ui.Instance(Of Aeditor).Editor.Text = ""
+                Ui.Instance(Of Aeditor).Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExitClosesThePort()
+        Ui.WithTerminal("none A=25",
+            Sub(Main, Line)
+                Main.MFileExit.PerformClick()
+                Assert.False(Main.Visible)
+                Assert.False(Main.MSComm1.PortOpen)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PortOpenSaysWhenThePortIsAlreadyOpen()
+        Ui.WithTerminal("none A=25",
+            Sub(Main, Line)
+                Ui.OnModal(Function(F) TypeOf F Is frmConfigScrn, Sub(F) CType(F, frmConfigScrn).CancelButton_Renamed.PerformClick())
+                Main.MOpen.PerformClick()
+                Assert.Equal({"Port is already open"}, Ui.Messages)
+                Assert.False(Main.MSComm1.PortOpen)
+                Main.MOpen.PerformClick()
+                Assert.True(Main.MSComm1.PortOpen)
+                Assert.Equal("COM1  9600,n,8,1", Main.Status.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ComSettingsListsThePortsAndOkReopensAndSaves()
+        Ui.WithTerminal("none A=25",
+            Sub(Main, Line)
+                Ui.OnModal(Function(F) TypeOf F Is frmConfigScrn, Sub(F) CType(F, frmConfigScrn).CancelButton_Renamed.PerformClick())
+                Main.MSettings.PerformClick()
+                Assert.Equal("", GetSetting("DRADEREX Terminal", "Properties", "Settings", ""))
+                Dim Listed As String() = Nothing
+                Ui.OnModal(Function(F) TypeOf F Is frmConfigScrn,
+                           Sub(F)
+                               Dim Config As frmConfigScrn = F
+                               Listed = Config.lstCommPort.Items.Cast(Of Object).Select(Function(I) CStr(I)).ToArray()
+                               Config.lstRate.SelectedItem = "19200"
+                               Config.OKButton.PerformClick()
+                           End Sub)
+                Main.MSettings.PerformClick()
+                Assert.Equal({"1"}, Listed)
+                Assert.True(Main.MSComm1.PortOpen)
+                Assert.Equal("Dumb Terminal COM-1 is Open", Main.Text)
+                Assert.Equal("19200,n,8,1", GetSetting("DRADEREX Terminal", "Properties", "Settings", ""))
+                Assert.Equal("1", GetSetting("DRADEREX Terminal", "Properties", "CommPort", ""))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FontSettingsAreSavedAndRestoredAtTheNextStart()
+        Ui.WithTerminal("none A=25",
+            Sub(Main, Line)
+                Ui.OnDialog(Main.CommonDialog1Font, Sub() Main.CommonDialog1Font.Font = New Drawing.Font("DejaVu Sans Mono", 14, Drawing.FontStyle.Bold))
+                Main.Mfonts.PerformClick()
+                Assert.Equal("DejaVu Sans Mono", Main.Term.Font.Name)
+                Main.Close()
+                Dim Again As DRADEREX_Term = Ui.StartMainForm(Fresh:=False)
+                Assert.Equal({"DejaVu Sans Mono", "True", "14"}, {Again.Term.Font.Name, CStr(Again.Term.Font.Bold), CStr(Again.Term.Font.SizeInPoints)})
+                Again.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LearnSendsItsCommands()
+        Ui.WithTerminal("none A=25",
+            Sub(Main, Line)
+                Main.MLearn.PerformClick()
+                Ui.WaitFor(Function() Line.Commands.Contains("+"))
+                Assert.StartsWith("P128" & vbLf & "+" & vbLf, Line.Commands)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub WebsiteAndManualsHandTheirPageToTheBrowser()
+        Ui.WithTerminal("none A=25",
+            Sub(Main, Line)
+                ' The browser is a host that is not here: Process.Start refuses the page.
+                For Each Item As Action In {CType(AddressOf Main.Mevlaro.PerformClick, Action), AddressOf Main.AMShome.PerformClick, AddressOf Main.ManualPage.PerformClick}
+                    Dim Refused As Exception = Assert.Throws(Of ComponentModel.Win32Exception)(Item)
+                    Assert.Contains("Process.Start", Refused.StackTrace)
+                Next
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AboutNamesTheProgram()
+        Ui.WithTerminal("none A=25",
+            Sub(Main, Line)
+                Main.about.PerformClick()
+                Assert.StartsWith("DRADEREX COCKPIT Version 1.2" & vbCrLf, Ui.Messages.Single())
+            End Sub)
+    End Sub
+End Class
