@@ -551,7 +551,7 @@ Partial Friend Class DRADEREX_Term
                     ' the last LineLen characters are removed first. For example "abc", CR, "x"
                     ' leaves only "x" on that line.
                     If GotCR = True Then
-                        If Len(Term.Text) > LineLen Then
+                        If Len(Term.Text) >= LineLen Then
                             Term.SelectionStart = Len(Term.Text) - LineLen
                             Term.SelectionLength = LineLen
                             Term.SelectedText = ""
@@ -1338,7 +1338,7 @@ Partial Friend Class DRADEREX_Term
         ' The first name after sorting becomes the working axis. PartyLine is set only if it is a
         ' valid letter, which also rules out an empty list.
         WorkingAxis = Microsoft.VisualBasic.Left(NameList, 1)
-        If ((InStr(GoodNames, WorkingAxis))) Then
+        If WorkingAxis <> "" AndAlso ((InStr(GoodNames, WorkingAxis))) Then
 
             PartyLine = True
 

@@ -275,4 +275,41 @@ Public Class TerminalTests
                 Assert.StartsWith("DRADEREX COCKPIT Version 1.2" & vbCrLf, Ui.Messages.Single())
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub UutXSendsACommandToAxisA()
+        Ui.WithTerminal("sin11 A=25",
+            Sub(Main, Line)
+                Scan(Main)
+                Main.uutX("V 9")
+                Assert.Contains("AV 9", Line.Commands)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PublicCallsOfTheModules()
+        Ui.Run(Sub()
+                   Dim Log As String = IO.Path.Combine(Application.StartupPath, "log.txt")
+                   IO.File.Delete(Log)
+                   Using Main As New DRADEREX_Term()
+                       Main.WriteLog("first ")
+                       Main.WriteLog("second")
+                   End Using
+                   Assert.Equal("first second", IO.File.ReadAllText(Log))
+               End Sub)
+        Assert.Equal(5, Global.SyvoTra.SyvoTra.Nz(5))
+        Assert.Null(Global.SyvoTra.SyvoTra.Nz(DBNull.Value))
+        SecurityActive = "D"
+        Assert.Equal(True, Global.SyvoTra.SyvoTra.EX_Security_On_Off("here"))
+        SecurityActive = ""
+        Assert.Null(Global.SyvoTra.SyvoTra.EX_Security_On_Off("here"))
+        ' The kernel32 stand-in reports the running kernel's version on the NT platform.
+        Dim Major As Integer = Environment.OSVersion.Version.Major
+        Assert.Equal(If(Major = 4, 1, If(Major = 5, CType(2, Object), Nothing)), Global.SyvoTra.SyvoTra.OPERATING_SYSTEM())
+        Assert.Equal(If(Major = 4 Or Major = 5, CType(Major = 5, Object), Nothing), Global.SyvoTra.SyvoTra.OPERATING_SYSTEM("Windows 2000"))
+        gOperatingSystem = 9
+        Pass_Settings()
+        Assert.Equal(If(Major = 4, 1S, If(Major = 5, 2S, 0S)), gOperatingSystem)
+    End Sub
 End Class
+

@@ -90,6 +90,10 @@ Friend Module Ui
                 End Sub)
     End Sub
 
+    Public Function CallPrivate(ByVal Owner As Object, ByVal Name As String, ByVal ParamArray Args As Object()) As Object
+        Return Owner.GetType().GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Owner, Args)
+    End Function
+
     Public Function Field(ByVal Owner As Object, ByVal Name As String) As Object
         Dim T As Type = Owner.GetType()
         Do
