@@ -138,7 +138,7 @@ ErrorHandler:
         End If
     End Sub
     Public Sub About_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles About.Click
-
+        MsgBox("DRADEREX Editor", MsgBoxStyle.OkOnly, Nothing)
     End Sub
     Public Sub EditCopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EditCopy.Click
         'Clear Clipboard and copy selected text

@@ -23,6 +23,8 @@ Friend Module Ui
             If Host Is Nothing Then
                 Dim Ready As New ManualResetEvent(False)
                 Dim T As New Thread(Sub()
+                                        ' Mono's file dialog starts in the desktop folder and refuses a choice while it is missing.
+                                        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
                                         Host = New Control()
                                         Host.CreateControl()
                                         Watcher = New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
@@ -81,13 +83,9 @@ Friend Module Ui
                 End Sub)
     End Sub
 
-    ''' <summary>Answers a file dialog with a path chosen, or Cancel for an empty one.</summary>
+    ''' <summary>Answers a file dialog with a path typed into its name box, or Cancel for an empty one.</summary>
     Public Sub OnFileDialog(ByVal Dialog As FileDialog, ByVal Path As String)
-        OnModal(Function(F) F Is Field(Dialog, "form"),
-                Sub(F)
-                    Dialog.FileName = Path
-                    F.DialogResult = If(Path <> "", DialogResult.OK, DialogResult.Cancel)
-                End Sub)
+        OnDialog(Dialog, Sub() CType(Field(Dialog, "fileNameComboBox"), ComboBox).Text = Path, Path <> "")
     End Sub
 
     Public Function CallPrivate(ByVal Owner As Object, ByVal Name As String, ByVal ParamArray Args As Object()) As Object
