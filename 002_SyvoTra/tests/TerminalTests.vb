@@ -228,6 +228,10 @@ Public Class TerminalTests
                 Assert.Equal("Dumb Terminal COM-1 is Open", Main.Text)
                 Assert.Equal("19200,n,8,1", GetSetting("DRADEREX Terminal", "Properties", "Settings", ""))
                 Assert.Equal("1", GetSetting("DRADEREX Terminal", "Properties", "CommPort", ""))
+                Main.Close()
+                Dim Again As DRADEREX_Term = Ui.StartMainForm(Fresh:=False)
+                Assert.Equal("19200,n,8,1", Again.MSComm1.Settings)
+                Again.Close()
             End Sub)
     End Sub
 
