@@ -57,12 +57,12 @@ Public Class TerminalTests
             Sub(Main, Line)
                 Scan(Main)
                 Dim Commands As String = Path.Combine(Line.Folder, "long.smc")
-                File.WriteAllLines(Commands, Enumerable.Repeat("V 1", 400))
+                File.WriteAllLines(Commands, Enumerable.Repeat("V 1", 1000))
                 Ui.OnFileDialog(Main.OpenSMCOpen, Commands)
                 Ui.After(1, Sub() If Key = 27 Then Ui.TypeText(Main.Term, ChrW(27)) Else Ui.PressKey(Main.Term, Keys.F8))
                 Main.mDownLoad.PerformClick()
                 Assert.Equal(" Download INcomplete", Ui.Messages.Last())
-                Assert.InRange(Line.Commands.Split(vbLf).Count(Function(L) L = "AV 1"), 1, 399)
+                Assert.InRange(Line.Commands.Split(vbLf).Count(Function(L) L = "AV 1"), 1, 999)
             End Sub)
     End Sub
 

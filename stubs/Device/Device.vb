@@ -15,7 +15,7 @@ Module Device
 
     Private Const GoodNames As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZabcdefghijklmnopqrstuvwxyz"
     ''' <summary>A scan polls every possible name, a few milliseconds each.</summary>
-    Private ReadOnly ScanTime As Integer = GoodNames.Length * 6
+    Private ReadOnly ScanTime As Integer = GoodNames.Length * 10
 
     Private Adapter As String
     Private Names As String = ""
