@@ -156,33 +156,40 @@ Public Class EditorTests
                    End Sub)
     End Sub
 
+    ''' <summary>Work done in the Calculator that Options > Calculator opens, closed after.</summary>
+    Private Shared Sub OnCalculator(ByVal Work As Action(Of Calculator))
+        Ui.OnModal(Function(F) TypeOf F Is Calculator,
+                   Sub(F)
+                       Work(F)
+                       F.Close()
+                   End Sub)
+    End Sub
+
+    ''' <summary>Clicks the buttons named by each character in turn; returns the display.</summary>
+    Private Shared Function Pressed(ByVal Calc As Calculator, ByVal Keys As String) As String
+        For Each K As Char In Keys
+            Calc.Controls.OfType(Of Button).First(Function(B) B.Text = K).PerformClick()
+        Next
+        Return Calc.Display.Text
+    End Function
+
     <Fact>
     Public Sub CalculatorComputesAndTransfersIntoTheEditor()
         WithEditor(Sub(Editor, Folder)
                        Dim Shown As New List(Of String)
-                       Ui.OnModal(Function(F) TypeOf F Is Calculator,
-                                  Sub(F)
-                                      Dim Calc As Calculator = F
-                                      Dim Press = Sub(Keys As String)
-                                                      For Each K As Char In Keys
-                                                          Dim Pressed As Button = Calc.Controls.OfType(Of Button).First(Function(B) B.Text = K)
-                                                          Pressed.PerformClick()
-                                                      Next
-                                                      Shown.Add(Calc.Display.Text)
-                                                  End Sub
-                                      Press("1.5*4=")
-                                      Press("9-2=")
-                                      Press("7/2=")
-                                      Press("8+")
-                                      Calc.ClearBttn.PerformClick()
-                                      Press("2=")
-                                      Calc.Over.PerformClick()
-                                      Shown.Add(Calc.Display.Text)
-                                      Calc.PlusMinus.PerformClick()
-                                      Shown.Add(Calc.Display.Text)
-                                      Calc.XferCalculation.PerformClick()
-                                      Calc.Close()
-                                  End Sub)
+                       OnCalculator(Sub(Calc)
+                                        Shown.Add(Pressed(Calc, "1.5*4="))
+                                        Shown.Add(Pressed(Calc, "9-2="))
+                                        Shown.Add(Pressed(Calc, "7/2="))
+                                        Shown.Add(Pressed(Calc, "8+"))
+                                        Calc.ClearBttn.PerformClick()
+                                        Shown.Add(Pressed(Calc, "2="))
+                                        Calc.Over.PerformClick()
+                                        Shown.Add(Calc.Display.Text)
+                                        Calc.PlusMinus.PerformClick()
+                                        Shown.Add(Calc.Display.Text)
+                                        Calc.XferCalculation.PerformClick()
+                                    End Sub)
                        Editor.Editor.Text = "V "
                        Editor.calc.PerformClick()
                        Assert.Equal({"6", "7", "3.5", "", "10", "0.1", "-0.1"}, Shown)
@@ -194,21 +201,12 @@ Public Class EditorTests
     Public Sub CalculatorIgnoresASecondPointAndKeepsZero()
         WithEditor(Sub(Editor, Folder)
                        Dim Shown As New List(Of String)
-                       Ui.OnModal(Function(F) TypeOf F Is Calculator,
-                                  Sub(F)
-                                      Dim Calc As Calculator = F
-                                      For Each K As Button In {Calc._Digits_1, Calc.DotBttn, Calc._Digits_2, Calc.DotBttn, Calc._Digits_5}
-                                          K.PerformClick()
-                                      Next
-                                      Shown.Add(Calc.Display.Text)
-                                      For Each K As Button In {Calc.Div, Calc._Digits_0, Calc.Equals_Renamed}
-                                          K.PerformClick()
-                                      Next
-                                      Shown.Add(Calc.Display.Text)
-                                      Calc.Over.PerformClick()
-                                      Shown.Add(Calc.Display.Text)
-                                      Calc.Close()
-                                  End Sub)
+                       OnCalculator(Sub(Calc)
+                                        Shown.Add(Pressed(Calc, "1.2.5"))
+                                        Shown.Add(Pressed(Calc, "/0="))
+                                        Calc.Over.PerformClick()
+                                        Shown.Add(Calc.Display.Text)
+                                    End Sub)
                        Editor.calc.PerformClick()
                        Assert.Equal({"1.25", "0", "0"}, Shown)
                    End Sub)

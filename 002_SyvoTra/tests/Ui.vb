@@ -60,32 +60,23 @@ Friend Module Ui
         Loop
     End Sub
 
-    Public Sub Pump(ByVal Seconds As Double)
-        Dim Until As Date = Now.AddSeconds(Seconds)
-        Do While Now < Until
-            Application.DoEvents()
-            Thread.Sleep(10)
-        Loop
-    End Sub
-
     ''' <summary>Runs Answer on the next shown modal window that Match picks.</summary>
     Public Sub OnModal(ByVal Match As Func(Of Form, Boolean), ByVal Answer As Action(Of Form))
         Handlers.Add(New Handler With {.Match = Match, .Answer = Answer})
     End Sub
 
-    ''' <summary>Answers a common dialog's next showing: Prepare works on the dialog, then OK (or Cancel).</summary>
-    Public Sub OnDialog(ByVal Dialog As CommonDialog, ByVal Prepare As Action, Optional ByVal Ok As Boolean = True)
+    ''' <summary>Answers a common dialog's next showing: Prepare works on the dialog, then OK.</summary>
+    Public Sub OnDialog(ByVal Dialog As CommonDialog, ByVal Prepare As Action)
         OnModal(Function(F) F Is Field(Dialog, "form"),
                 Sub(F)
                     Prepare()
-                    Dim ButtonName As String = If(Ok, If(TypeOf Dialog Is FileDialog, "openSaveButton", "okButton"), "cancelButton")
-                    CType(Field(Dialog, ButtonName), Button).PerformClick()
+                    CType(Field(Dialog, If(TypeOf Dialog Is FileDialog, "openSaveButton", "okButton")), Button).PerformClick()
                 End Sub)
     End Sub
 
-    ''' <summary>Answers a file dialog with a path typed into its name box, or Cancel for an empty one.</summary>
+    ''' <summary>Answers a file dialog with a path typed into its name box.</summary>
     Public Sub OnFileDialog(ByVal Dialog As FileDialog, ByVal Path As String)
-        OnDialog(Dialog, Sub() CType(Field(Dialog, "fileNameComboBox"), ComboBox).Text = Path, Path <> "")
+        OnDialog(Dialog, Sub() CType(Field(Dialog, "fileNameComboBox"), ComboBox).Text = Path)
     End Sub
 
     Public Function CallPrivate(ByVal Owner As Object, ByVal Name As String, ByVal ParamArray Args As Object()) As Object

@@ -94,10 +94,7 @@ Namespace AxMSCommLib
             End Set
         End Property
 
-        Public Property Output As Object
-            Get
-                Return ""
-            End Get
+        Public WriteOnly Property Output As Object
             Set(ByVal Value As Object)
                 If Not PortOpen Then Err.Raise(8018, , "Operation valid only when the port is open")
                 Dim Bytes As Byte() = Latin1.GetBytes(CStr(Value))
