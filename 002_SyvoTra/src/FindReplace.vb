@@ -13,6 +13,10 @@ Friend Class FindReplace
 		End If
 		Aeditor.Editor.SelectionStart = Found - 1
 		Aeditor.Editor.SelectionLength = Len(FindText.Text)
+		' The editor shows its selection only while it holds the focus; owned by the editor, this
+		' window stays in front of it for the next click.
+		Me.Owner = Aeditor
+		Aeditor.Editor.Focus()
 	End Sub
 
 	Private Sub ReplaceButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ReplaceButton.Click

@@ -9,20 +9,15 @@ Friend Class DeviceLine
 
     Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "syvotra-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly Socat As Process
-    Private ReadOnly Received As New Text.StringBuilder
 
     Public Sub New(ByVal ParamArray Args As String())
         Directory.CreateDirectory(Folder)
         Dim Device As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Device.exe")
-        Socat = New Process With {.StartInfo = New ProcessStartInfo("socat", "pty,link=COM1,rawer ""EXEC:mono " & Device & " " & String.Join(" ", Args) & """") With {
-            .WorkingDirectory = Folder, .UseShellExecute = False, .RedirectStandardError = True}}
-        AddHandler Socat.ErrorDataReceived, Sub(S, E)
-                                                SyncLock Received
-                                                    Received.AppendLine(E.Data)
-                                                End SyncLock
-                                            End Sub
+        ' The device's standard error, the commands it received, goes to a file that it has written
+        ' before it answers.
+        Socat = New Process With {.StartInfo = New ProcessStartInfo("socat", "pty,link=COM1,rawer ""SYSTEM:mono " & Device & " " & String.Join(" ", Args) & " 2>commands.log""") With {
+            .WorkingDirectory = Folder, .UseShellExecute = False}}
         Socat.Start()
-        Socat.BeginErrorReadLine()
         Dim Until As Date = Now.AddSeconds(10)
         Do Until File.Exists(Path.Combine(Folder, "COM1")) Or Now > Until
             Threading.Thread.Sleep(20)
@@ -33,9 +28,8 @@ Friend Class DeviceLine
     ''' <summary>The command lines that reached the device, one a line.</summary>
     Public ReadOnly Property Commands As String
         Get
-            SyncLock Received
-                Return Received.ToString()
-            End SyncLock
+            Dim Log As String = Path.Combine(Folder, "commands.log")
+            Return If(File.Exists(Log), File.ReadAllText(Log), "")
         End Get
     End Property
 

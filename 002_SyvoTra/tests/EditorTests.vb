@@ -120,8 +120,12 @@ Public Class EditorTests
                        Find.ReplaceText.Text = "W"
                        Find.FindNext.PerformClick()
                        Assert.Equal(0, Editor.Editor.SelectionStart)
+                       ' The editor shows its selection only with the focus; Find / Replace stays in front of it.
+                       Assert.True(Editor.Editor.Focused And Find.Owner Is Editor)
+                       Find.FindText.Focus()
                        Find.ReplaceButton.PerformClick()
                        Assert.Equal(10, Editor.Editor.SelectionStart)
+                       Assert.True(Editor.Editor.Focused)
                        Find.ReplaceButton.PerformClick()
                        Assert.Equal("W 1" & vbCrLf & "D 2" & vbCrLf & "W 3", Editor.Editor.Text)
                        Assert.Equal({"""V"" was not found"}, Ui.Messages)

@@ -59,7 +59,7 @@ Public Class TerminalTests
                 Dim Commands As String = Path.Combine(Line.Folder, "long.smc")
                 File.WriteAllLines(Commands, Enumerable.Repeat("V 1", 1000))
                 Ui.OnFileDialog(Main.OpenSMCOpen, Commands)
-                Ui.After(1, Sub() If Key = 27 Then Ui.TypeText(Main.Term, ChrW(27)) Else Ui.PressKey(Main.Term, Keys.F8))
+                Ui.WhenTrue(Function() Line.Commands.Contains("AV 1"), Sub() If Key = 27 Then Ui.TypeText(Main.Term, ChrW(27)) Else Ui.PressKey(Main.Term, Keys.F8))
                 Main.mDownLoad.PerformClick()
                 Assert.Equal(" Download INcomplete", Ui.Messages.Last())
                 Assert.InRange(Line.Commands.Split(vbLf).Count(Function(L) L = "AV 1"), 1, 999)
@@ -149,7 +149,7 @@ Public Class TerminalTests
                 File.WriteAllLines(Commands, {"X0", "V 50"})
                 Ui.OnFileDialog(Main.OpenSMCOpen, Commands)
                 Main.mDownLoad.PerformClick()
-                Assert.Contains("X0" & vbLf & "V 50" & vbLf, Line.Commands)
+                Ui.WaitFor(Function() Line.Commands.Contains("X0" & vbLf & "V 50" & vbLf))
                 Assert.Equal({" Download Complete"}, Ui.Messages)
             End Sub)
     End Sub

@@ -93,8 +93,7 @@ Friend Module Ui
     End Function
 
     ''' <summary>
-    ''' Answers the message boxes first; then each handler's window, again a second later while
-    ''' that window stays open (a click that a message box took is repeated).
+    ''' Answers the message boxes first; then each handler's window, once, as soon as it is shown.
     ''' </summary>
     Private Sub Watcher_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Watcher.Tick
         Dim Shown As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(F) F.Visible).ToList()
@@ -104,14 +103,9 @@ Friend Module Ui
             Return
         Next
         Handlers.RemoveAll(Function(H) H.Window IsNot Nothing AndAlso Not Shown.Contains(H.Window))
-        For Each H As Handler In Handlers
-            If H.Window Is Nothing Then
-                H.Window = Shown.FirstOrDefault(H.Match)
-                If H.Window Is Nothing Then Continue For
-            ElseIf Now < H.Fired.AddSeconds(1) Then
-                Continue For
-            End If
-            H.Fired = Now
+        For Each H As Handler In Handlers.Where(Function(Waiting) Waiting.Window Is Nothing)
+            H.Window = Shown.FirstOrDefault(H.Match)
+            If H.Window Is Nothing Then Continue For
             Host.BeginInvoke(H.Answer, H.Window)
             Return
         Next
@@ -121,7 +115,6 @@ Friend Module Ui
         Public Match As Func(Of Form, Boolean)
         Public Answer As Action(Of Form)
         Public Window As Form
-        Public Fired As Date
     End Class
 
     ''' <summary>A key pressed in a control, raised as the control raises it.</summary>
@@ -139,14 +132,15 @@ Friend Module Ui
         GetType(Control).GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Target, New Object() {Args})
     End Sub
 
-    ''' <summary>Runs Work once, Seconds from now, on the window thread (a running exchange pumps it).</summary>
-    Public Sub After(ByVal Seconds As Double, ByVal Work As Action)
-        Dim Once As New System.Windows.Forms.Timer With {.Interval = CInt(Seconds * 1000)}
-        AddHandler Once.Tick, Sub()
-                                  Once.Dispose()
+    ''' <summary>Runs Work once, as soon as the condition holds, on the window thread (a running exchange pumps it).</summary>
+    Public Sub WhenTrue(ByVal Condition As Func(Of Boolean), ByVal Work As Action)
+        Dim Poll As New System.Windows.Forms.Timer With {.Interval = 10}
+        AddHandler Poll.Tick, Sub()
+                                  If Not Condition() Then Exit Sub
+                                  Poll.Dispose()
                                   Work()
                               End Sub
-        Once.Start()
+        Poll.Start()
     End Sub
 
     ''' <summary>The main window started on the device stand-in with these arguments, closed after Work.</summary>
