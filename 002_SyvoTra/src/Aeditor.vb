@@ -75,7 +75,7 @@ Partial Friend Class Aeditor
             Exit Sub
         End If
         NF = FreeFile
-        FileOpen(1, CommonDialog1Open.FileName, OpenMode.Input, OpenAccess.Default, OpenShare.Default, -1)
+        FileOpen(NF, CommonDialog1Open.FileName, OpenMode.Input, OpenAccess.Default, OpenShare.Default, -1)
         temp = InputString(NF, LOF(NF))
         FileClose(NF)
         Editor.Text = temp
@@ -84,6 +84,7 @@ Partial Friend Class Aeditor
         Exit Sub
 
 ErrorHandler:
+        FileClose(NF)
         ' Error number 2 returns quietly and keeps OpenFile; any other error clears OpenFile, so
         ' the next Save goes through Save As.
         If Err.Number = 2 Then Exit Sub
@@ -104,10 +105,9 @@ ErrorHandler:
         Dim NF As Short
 
         NF = FreeFile
-        FileOpen(1, OpenFile, OpenMode.Output, OpenAccess.Default, OpenShare.Default, -1)
-        ' PrintLine adds a line break after the text, so the file holds the text plus a trailing
-        ' line ending.
-        PrintLine(NF, Editor.Text)
+        FileOpen(NF, OpenFile, OpenMode.Output, OpenAccess.Default, OpenShare.Default, -1)
+        ' Print writes the text as it is, so opening and saving a file leaves it unchanged.
+        Print(NF, Editor.Text)
         FileClose(NF)
         ' OriginalTxt is updated only after the write completes, so a failed save still counts as
         ' unsaved.
@@ -143,11 +143,12 @@ ErrorHandler:
     Public Sub EditCopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EditCopy.Click
         'Clear Clipboard and copy selected text
         My.Computer.Clipboard.Clear()
-        My.Computer.Clipboard.SetText(Editor.SelectedText)
+        ' SetText refuses empty text; with nothing selected the clipboard is left empty.
+        If Editor.SelectionLength > 0 Then My.Computer.Clipboard.SetText(Editor.SelectedText)
     End Sub
     Public Sub EditCut_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EditCut.Click
         'Copy to clipboard, then remove selected text
-        My.Computer.Clipboard.SetText(Editor.SelectedText)
+        If Editor.SelectionLength > 0 Then My.Computer.Clipboard.SetText(Editor.SelectedText)
         Editor.SelectedText = ""
     End Sub
     Public Sub EditFind_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EditFind.Click
@@ -175,7 +176,16 @@ ErrorHandler:
         Editor.SelectionLength = Len(Editor.Text)
     End Sub
     Public Sub FileNew_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FileNew.Click
-        'Resets text to 0 length and forgets the open file
+        'Resets text to 0 length and forgets the open file, once unsaved changes are saved or
+        'abandoned; Cancel keeps them.
+        If Editor.Text <> OriginalTxt Then
+            Dim Q As Integer
+            Q = MsgBox("Changes have not been saved " & vbCrLf & "Save now or No to abandon? ", CType(MsgBoxStyle.Exclamation + MsgBoxStyle.YesNoCancel + MsgBoxStyle.DefaultButton2, MsgBoxStyle))
+            If Q = MsgBoxResult.Cancel Then Exit Sub
+            If Q = MsgBoxResult.Yes Then SaveIt_click()
+            ' A save that was cancelled or failed keeps the text.
+            If Q = MsgBoxResult.Yes And Editor.Text <> OriginalTxt Then Exit Sub
+        End If
         Editor.Text = ""
         OpenFile = ""
         OriginalTxt = ""
@@ -192,7 +202,7 @@ ErrorHandler:
             Exit Sub
         End If
         NF = FreeFile
-        FileOpen(1, CommonDialog1Open.FileName, OpenMode.Input, OpenAccess.Default, OpenShare.Default, -1)
+        FileOpen(NF, CommonDialog1Open.FileName, OpenMode.Input, OpenAccess.Default, OpenShare.Default, -1)
         temp = InputString(NF, LOF(NF))
         FileClose(NF)
         Editor.Text = temp
@@ -204,6 +214,7 @@ ErrorHandler:
         Exit Sub
 
 ErrorHandler:
+        FileClose(NF)
         If Err.Number = 2 Then Exit Sub
         MsgBox("Unkown error while opening file " & CommonDialog1Open.FileName, MsgBoxStyle.OkOnly)
         OpenFile = ""
@@ -226,8 +237,8 @@ ErrorHandler:
         Dim NF As Short
 
         NF = FreeFile
-        FileOpen(1, OpenFile, OpenMode.Output, OpenAccess.Default, OpenShare.Default, -1)
-        PrintLine(NF, Editor.Text)
+        FileOpen(NF, OpenFile, OpenMode.Output, OpenAccess.Default, OpenShare.Default, -1)
+        Print(NF, Editor.Text)
         FileClose(NF)
         OriginalTxt = Editor.Text
         Exit Sub
@@ -259,8 +270,8 @@ ErrorHandler:
         ' message read.
         CommonDialog1Open.FileName = CommonDialog1Save.FileName
         NF = FreeFile
-        FileOpen(1, CommonDialog1Open.FileName, OpenMode.Output, OpenAccess.Default, OpenShare.Default, -1)
-        PrintLine(NF, Editor.Text)
+        FileOpen(NF, CommonDialog1Open.FileName, OpenMode.Output, OpenAccess.Default, OpenShare.Default, -1)
+        Print(NF, Editor.Text)
         FileClose(NF)
         OpenFile = CommonDialog1Open.FileName
         OriginalTxt = Editor.Text
@@ -272,11 +283,10 @@ ErrorHandler:
         OpenFile = ""
     End Sub
     Private Sub ProcessLower_Click()
-        Dim SelLoc As Short, SelLen As Short
+        Dim SelLoc As Integer, SelLen As Integer
 
-        ' CShort overflows when the selection start or length exceeds 32767.
-        SelLoc = CShort(Editor.SelectionStart)
-        SelLen = CShort(Editor.SelectionLength)
+        SelLoc = Editor.SelectionStart
+        SelLen = Editor.SelectionLength
         ' Assigning SelectedText collapses the selection, so position and length are put back
         ' afterwards.
         Editor.SelectedText = LCase(Editor.SelectedText)
@@ -285,30 +295,32 @@ ErrorHandler:
     End Sub
     Private Sub ProcessNumber_Click()
         Dim AllText As String, Line As String
-        Dim a As Short, B As Short, LineNumber As Short
+        Dim a As Integer, B As Integer, LineNumber As Integer
 
         AllText = ""
         Line = ""
         a = 1
         LineNumber = 1
-        B = CShort(InStr(Editor.Text, vbLf))
+        B = InStr(Editor.Text, vbLf)
 
         Do While B > 0
             ' Each piece runs from a through the line feed. Example: "ab" & vbCrLf & "cd" gives B
             ' = 4 and the first line "001  ab" & vbCrLf; numbers pad to three digits.
-            Line = VB6.Format(LineNumber, "000") & "  " & Mid(Editor.Text, a, CShort(B - a) + 1)
+            Line = VB6.Format(LineNumber, "000") & "  " & Mid(Editor.Text, a, B - a + 1)
             LineNumber = LineNumber + 1
             a = B + 1
-            B = CShort(InStr(a, Editor.Text, vbLf))
+            B = InStr(a, Editor.Text, vbLf)
             AllText = AllText & Line
         Loop
+        ' The last line, when no line feed ends it.
+        If a <= Len(Editor.Text) Then AllText = AllText & VB6.Format(LineNumber, "000") & "  " & Mid(Editor.Text, a)
         Editor.Text = AllText 'put the new text in the TextBox
     End Sub
     Private Sub ProcessUpper_Click()
-        Dim SelLoc As Object, SelLen As Short
+        Dim SelLoc As Object, SelLen As Integer
 
         SelLoc = Editor.SelectionStart
-        SelLen = CShort(Editor.SelectionLength)
+        SelLen = Editor.SelectionLength
         Editor.SelectedText = UCase(Editor.SelectedText)
         Editor.SelectionStart = SelLoc
         Editor.SelectionLength = SelLen

@@ -4,8 +4,8 @@ Option Explicit On
 
 Public Module GlobalModule
     ''' <summary>
-    ''' These values differ from the constants of the same names in SyvoTra. Code in this module
-    ''' binds to the values here.
+    ''' These values are those of the constants of the same names in SyvoTra, which
+    ''' OPERATING_SYSTEM returns. Code in this module binds to the values here.
     ''' </summary>
     Public Const OPERATING_SYSTEM_WIN_2000 As Short = 2
     Public Const OPERATING_SYSTEM_WIN_95 As Short = 0
@@ -25,8 +25,8 @@ Public Module GlobalModule
     Public File_Save As String
 
     Public Sub Pass_Settings()
-        ' Converting to Short turns an unset result into 0, the same value as
-        ' OPERATING_SYSTEM_WIN_95.
+        ' Converting to Short turns an unset result (a platform not listed) into 0, the same value
+        ' as OPERATING_SYSTEM_WIN_95.
         gOperatingSystem = OPERATING_SYSTEM()
     End Sub
     Public Enum VbDateTimeFormat

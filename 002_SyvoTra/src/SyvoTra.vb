@@ -120,13 +120,13 @@ Module SyvoTra
     Public Const SW_SHOWNORMAL As Integer = 1
 
     ''' <summary>
-    ''' GlobalModule declares these names with other values (NT4 is 3 there). Unqualified uses
-    ''' inside this module bind to the values here.
+    ''' GlobalModule declares these names with the same values, which callers compare
+    ''' gOperatingSystem with. Unqualified uses inside this module bind to the values here.
     ''' </summary>
     Public Const OPERATING_SYSTEM_WIN_95 As Integer = 0
-    Public Const OPERATING_SYSTEM_WIN_NT4 As Integer = 1
+    Public Const OPERATING_SYSTEM_WIN_NT4 As Integer = 3
     Public Const OPERATING_SYSTEM_WIN_2000 As Integer = 2
-    Public Const OPERATING_SYSTEM_WIN_XP As Integer = 3
+    Public Const OPERATING_SYSTEM_WIN_XP As Integer = 4
 
     'Media Players
     Public Const RealNetworks As String = "realplay.exe"
@@ -233,7 +233,8 @@ Module SyvoTra
                                 OPERATING_SYSTEM = False
                             End If
                         Case 5
-                            If Lets_Try_For_SO = "Windows 2000" Then
+                            ' 5.1 and 5.2 are XP, not 2000.
+                            If Lets_Try_For_SO = "Windows 2000" And dwVerInfo.dwMinorVersion = 0 Then
                                 OPERATING_SYSTEM = True
                             Else
                                 OPERATING_SYSTEM = False
@@ -257,7 +258,14 @@ Module SyvoTra
                         Case 4
                             OPERATING_SYSTEM = OPERATING_SYSTEM_WIN_NT4
                         Case 5
-                            OPERATING_SYSTEM = OPERATING_SYSTEM_WIN_2000
+                            If dwVerInfo.dwMinorVersion = 0 Then
+                                OPERATING_SYSTEM = OPERATING_SYSTEM_WIN_2000
+                            Else
+                                OPERATING_SYSTEM = OPERATING_SYSTEM_WIN_XP
+                            End If
+                        Case Is > 5
+                            ' Later versions are reported as the newest system listed.
+                            OPERATING_SYSTEM = OPERATING_SYSTEM_WIN_XP
                     End Select
             End Select
         End If

@@ -72,7 +72,7 @@ Partial Public Class SyvoTraNew
         RxLED.Visible = False
 
         If WindowState <> FormWindowState.Minimized Then
-            Frame1.SetBounds(VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(Me.ClientRectangle.Width) / 2), VB6.TwipsToPixelsY(40), Me.ClientRectangle.Width, VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(Me.ClientRectangle.Height) - VB6.PixelsToTwipsY(Me.StatusArea.Height) - 40))
+            Frame1.SetBounds(VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(Me.ClientRectangle.Width) / 2), VB6.TwipsToPixelsY(40), VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(Me.ClientRectangle.Width) / 2), VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(Me.ClientRectangle.Height) - VB6.PixelsToTwipsY(Me.StatusArea.Height) - 40))
         End If
 
         If WindowState <> FormWindowState.Minimized Then
@@ -352,12 +352,11 @@ Partial Public Class SyvoTraNew
         Term.ReadOnly = True
         prn("Resetting ...")
 
-        Reset2Sin()
-
         SomeError = False
         Status.Text = "Resetting"
         Cursor.Current = Windows.Forms.Cursors.Default
 
+        ' A SIN-10 party line is left before Reset2Sin clears PartyLine.
         If PartyLine Then
             If SinType = 10 Then
                 EchoOn()
@@ -367,6 +366,8 @@ Partial Public Class SyvoTraNew
             Mode.Text = "Dumb Terminal Mode"
 
         End If
+
+        Reset2Sin()
 
         ' With the port closed this returns before identification, so SinType and the buttons keep
         ' their earlier state.

@@ -275,6 +275,7 @@ Partial Friend Class DRADEREX_Term
 
         Next x
 
+        EchoOn()
         Wait(15)
     End Sub
 	Private Sub startSIN8()
@@ -868,13 +869,13 @@ Partial Friend Class DRADEREX_Term
         Term.ReadOnly = True
         prn("Resetting ...")
 
-        Reset2Sin()
-
         SomeError = False
         Status.Text = "Resetting"
 
         Cursor.Current = Cursors.Default
 
+        ' A SIN-10 party line is left while PartyLine still lets the exchanges read their replies;
+        ' Reset2Sin then clears it.
         If PartyLine Then
             If SinType = 10 Then
                 EchoOn()
@@ -884,6 +885,8 @@ Partial Friend Class DRADEREX_Term
 
             Mode.Text = "Dumb Terminal Mode"
         End If
+
+        Reset2Sin()
 
         If MSComm1.PortOpen = False Then
             Me.Text = "Error COM-PORT CLOSED"
@@ -1232,8 +1235,8 @@ Partial Friend Class DRADEREX_Term
         Select Case SinType
             Case 8
                 startSIN8()
-                If Aborting Then Exit Sub
-                Xmit(16)
+                If Aborting Then Exit Select
+                Xmit(Chr(16))
 
             Case 9
                 NoShow = False
@@ -1254,7 +1257,7 @@ Partial Friend Class DRADEREX_Term
                 LightTX()
                 Xmit("&P1")
                 GetResult(300)
-                If Aborting Then Exit Sub
+                If Aborting Then Exit Select
                 NameList = RXbuffer
 
             Case 11
@@ -1272,7 +1275,7 @@ Partial Friend Class DRADEREX_Term
                 Wait(20)
 
                 GetResult(100)
-                If Aborting Then Exit Sub
+                If Aborting Then Exit Select
                 NameList = RXbuffer
 
             Case Else
@@ -1591,8 +1594,7 @@ Partial Friend Class DRADEREX_Term
         OpenSMCOpen.Title = "Select SMC command File"
         OpenSMCOpen.Filter = "(*.smc)|*.smc|All Files (*.*)|*.*"
         OpenSMCOpen.FileName = File_Name
-        OpenSMCOpen.ShowDialog()
-        If OpenSMCOpen.FileName = "" Then
+        If OpenSMCOpen.ShowDialog() = Windows.Forms.DialogResult.Cancel Or OpenSMCOpen.FileName = "" Then
             DownLoading = False
             DownLoadingdt = False
             Exit Sub

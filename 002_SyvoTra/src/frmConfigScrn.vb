@@ -6,6 +6,7 @@ Friend Class frmConfigScrn
 	Inherits System.Windows.Forms.Form
 	
 	Dim hFakePort, OldPort As Integer
+	Dim WasOpen As Boolean
 	
 	Private Const FILE_SHARE_READ As Integer = &H1
 	Private Const FILE_SHARE_WRITE As Integer = &H2
@@ -23,14 +24,18 @@ Friend Class frmConfigScrn
 	Private Declare Function CloseHandle Lib "kernel32" (ByVal hObject As Integer) As Integer
 	
 	Private Sub CancelButton_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CancelButton_Renamed.Click
+		' The port that Load closed is opened again.
+		On Error Resume Next
+		If WasOpen Then DRADEREX_Term.MSComm1.PortOpen = True
 		Me.Close()
 	End Sub
     ''' <summary>
     ''' Closing the main window's port first lets its own port pass the open test in ListComports,
-    ''' so it still appears in the list.
+    ''' so it still appears in the list. Cancel opens it again.
     ''' </summary>
     Private Sub frmConfigScrn_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 1:    On Error Resume Next
+      WasOpen = DRADEREX_Term.MSComm1.PortOpen
 2:    If DRADEREX_Term.MSComm1.PortOpen Then
 3:        DRADEREX_Term.MSComm1.PortOpen = False
 4:    End If
@@ -156,6 +161,8 @@ Friend Class frmConfigScrn
 
         ' The list text is the COM number, not the list index.
         Dim Port As Integer = CInt(VB6.GetItemString(lstCommPort, lstCommPort.SelectedIndex))
+        ' ListComports made OldPort a list index; the COM number in use is kept for the restore below.
+        OldPort = DRADEREX_Term.MSComm1.CommPort
         DRADEREX_Term.MSComm1.CommPort = Port
 
         Dim CommOpen As Boolean = (DRADEREX_Term.MSComm1.CommPort <> 0)

@@ -34,18 +34,25 @@ Public Class EditorTests
                        Assert.Equal("V 1" & vbCrLf, Editor.Editor.Text)
                        Editor.Editor.Text = "V 2"
                        Editor.FileSave.PerformClick()
-                       Assert.Equal("V 2" & vbCrLf, File.ReadAllText(First))
+                       Assert.Equal("V 2", File.ReadAllText(First))
                        Ui.OnFileDialog(Editor.CommonDialog1Save, Second)
                        Editor.FileSaveAs.PerformClick()
-                       Assert.Equal("V 2" & vbCrLf, File.ReadAllText(Second))
+                       Assert.Equal("V 2", File.ReadAllText(Second))
                        Editor.Editor.Text = "V 3"
                        Editor.FileSave.PerformClick()
-                       Assert.Equal("V 3" & vbCrLf, File.ReadAllText(Second))
+                       Assert.Equal("V 3", File.ReadAllText(Second))
+                       ' New asks about unsaved changes: Cancel keeps them, No abandons them.
+                       Editor.Editor.Text = "V 4"
+                       Ui.Answers.Enqueue(DialogResult.Cancel)
+                       Editor.FileNew.PerformClick()
+                       Assert.Equal("V 4", Editor.Editor.Text)
+                       Ui.Answers.Enqueue(DialogResult.No)
                        Editor.FileNew.PerformClick()
                        Assert.Equal("", Editor.Editor.Text)
                        Editor.FileSave.PerformClick()
-                       Assert.Equal({"nothing to save"}, Ui.Messages)
-                       Assert.Equal("V 3" & vbCrLf, File.ReadAllText(Second))
+                       Assert.Equal("nothing to save", Ui.Messages.Last())
+                       Assert.Equal(3, Ui.Messages.Count)
+                       Assert.Equal("V 3", File.ReadAllText(Second))
                    End Sub)
     End Sub
 
@@ -61,7 +68,7 @@ Public Class EditorTests
                        Ui.OnFileDialog(Editor.CommonDialog1Save, Saved)
                        Editor.FileExit.PerformClick()
                        Assert.False(Editor.Visible)
-                       Assert.Equal("V 5" & vbCrLf, File.ReadAllText(Saved))
+                       Assert.Equal("V 5", File.ReadAllText(Saved))
                        Assert.Equal(2, Ui.Messages.Count)
                        Editor = Ui.Instance(Of Aeditor)()
                        Editor.Show()
@@ -82,7 +89,7 @@ Public Class EditorTests
                        Ui.OnFileDialog(Editor.CommonDialog1Save, Saved)
                        Editor.Close()
                        Assert.Equal({"Changes have been made" & vbCrLf & "Select Y to save"}, Ui.Messages)
-                       Assert.Equal("V 7" & vbCrLf, File.ReadAllText(Saved))
+                       Assert.Equal("V 7", File.ReadAllText(Saved))
                    End Sub)
     End Sub
 
@@ -90,6 +97,11 @@ Public Class EditorTests
     Public Sub CopyCutPasteAndSelectAll()
         WithEditor(Sub(Editor, Folder)
                        Editor.Editor.Text = "V 100"
+                       ' With nothing selected, Copy empties the clipboard and Cut changes nothing.
+                       My.Computer.Clipboard.SetText("old")
+                       Editor.EditCut.PerformClick()
+                       Editor.EditCopy.PerformClick()
+                       Assert.False(My.Computer.Clipboard.ContainsText())
                        Editor.EditSelect.PerformClick()
                        Assert.Equal("V 100", Editor.Editor.SelectedText)
                        Editor.EditCopy.PerformClick()

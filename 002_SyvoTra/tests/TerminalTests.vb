@@ -40,6 +40,8 @@ Public Class TerminalTests
                 Main.Reset_Renamed.PerformClick()
                 Assert.Equal("Dumb Terminal Mode", Main.Mode.Text)
                 Assert.Equal("SIN-10 was Found", Main.Status.Text)
+                ' The SIN-10 is told to echo again and to leave party line mode.
+                Assert.EndsWith("&E5" & vbLf & "&P0" & vbLf, Line.Commands)
                 Scan(Main)
                 Ui.TypeText(Main.Term, ChrW(3))
                 Ui.WaitFor(Function() Main.Mode.Text = "Dumb Terminal Mode")
@@ -63,6 +65,19 @@ Public Class TerminalTests
                 Main.mDownLoad.PerformClick()
                 Assert.Equal(" Download INcomplete", Ui.Messages.Last())
                 Assert.InRange(Line.Commands.Split(vbLf).Count(Function(L) L = "AV 1"), 1, 999)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EscapeAbortsAPartyScanAndTheTerminalShowsAgain()
+        Ui.WithTerminal("sin11 A=25",
+            Sub(Main, Line)
+                Ui.WhenTrue(Function() Line.Commands.Contains("&"), Sub() Ui.TypeText(Main.Term, ChrW(27)))
+                Main.PartyButton.PerformClick()
+                Assert.Equal("*** Aborted ***", Main.SysError.Text)
+                Main.ClearScreenbutton.PerformClick()
+                Ui.TypeText(Main.Term, "AX0" & vbCr)
+                Ui.WaitFor(Function() Main.Term.Text.Contains("25"))
             End Sub)
     End Sub
 
@@ -98,6 +113,8 @@ Public Class TerminalTests
             Sub(Main, Line)
                 Main.StartSIN8_button.PerformClick()
                 Assert.Contains("Axis A= SMC-25" & vbCrLf & "Axis b= SMC-26" & vbCrLf, Main.Term.Text)
+                ' The scan ends with the control code 16, not with the digits "16".
+                Assert.DoesNotContain("16", Line.Commands.Split(vbLf))
                 Assert.Equal("Party Line Mode", Main.Mode.Text)
             End Sub)
     End Sub
@@ -151,6 +168,11 @@ Public Class TerminalTests
                 Main.mDownLoad.PerformClick()
                 Ui.WaitFor(Function() Line.Commands.Contains("X0" & vbLf & "V 50" & vbLf))
                 Assert.Equal({" Download Complete"}, Ui.Messages)
+                ' Cancel in the file dialog of the next download sends nothing.
+                Ui.OnModal(Function(F) F Is Ui.Field(Main.OpenSMCOpen, "form"), Sub(F) F.DialogResult = DialogResult.Cancel)
+                Main.mDownLoad.PerformClick()
+                Assert.Equal({" Download Complete"}, Ui.Messages)
+                Assert.Equal("X0" & vbLf & "V 50" & vbLf, Line.Commands)
             End Sub)
     End Sub
 
@@ -178,6 +200,7 @@ Public Class TerminalTests
                 Assert.StartsWith("'A= SMC-25 Date: ", Image(0))
                 Assert.Equal({"\0 255", "\255 255", "\517 3"}, {Image(1), Image(256), Image(257)})
                 Assert.Equal(258, Image.Length)
+                Assert.EndsWith("&E5" & vbLf, Line.Commands)
                 Ui.Instance(Of Aeditor).Editor.Text = ""
                 Ui.Instance(Of Aeditor).Close()
             End Sub)
@@ -200,7 +223,8 @@ Public Class TerminalTests
                 Ui.OnModal(Function(F) TypeOf F Is frmConfigScrn, Sub(F) CType(F, frmConfigScrn).CancelButton_Renamed.PerformClick())
                 Main.MOpen.PerformClick()
                 Assert.Equal({"Port is already open"}, Ui.Messages)
-                Assert.False(Main.MSComm1.PortOpen)
+                Assert.True(Main.MSComm1.PortOpen)
+                Main.MSComm1.PortOpen = False
                 Main.MOpen.PerformClick()
                 Assert.True(Main.MSComm1.PortOpen)
                 Assert.Equal("COM1  9600,n,8,1", Main.Status.Text)
@@ -214,6 +238,7 @@ Public Class TerminalTests
                 Ui.OnModal(Function(F) TypeOf F Is frmConfigScrn, Sub(F) CType(F, frmConfigScrn).CancelButton_Renamed.PerformClick())
                 Main.MSettings.PerformClick()
                 Assert.Equal("", GetSetting("DRADEREX Terminal", "Properties", "Settings", ""))
+                Assert.True(Main.MSComm1.PortOpen)
                 Dim Listed As String() = Nothing
                 Ui.OnModal(Function(F) TypeOf F Is frmConfigScrn,
                            Sub(F)
@@ -228,6 +253,17 @@ Public Class TerminalTests
                 Assert.Equal("Dumb Terminal COM-1 is Open", Main.Text)
                 Assert.Equal("19200,n,8,1", GetSetting("DRADEREX Terminal", "Properties", "Settings", ""))
                 Assert.Equal("1", GetSetting("DRADEREX Terminal", "Properties", "CommPort", ""))
+                ' A port that is listed but fails to open gives the port in use back.
+                File.WriteAllText("COM3", "")
+                Ui.OnModal(Function(F) TypeOf F Is frmConfigScrn,
+                           Sub(F)
+                               File.Delete("COM3")
+                               CType(F, frmConfigScrn).lstCommPort.SelectedItem = "3"
+                               CType(F, frmConfigScrn).OKButton.PerformClick()
+                           End Sub)
+                Main.MSettings.PerformClick()
+                Assert.Equal("Unable to open new COM3", Ui.Messages.Last())
+                Assert.Equal(1S, Main.MSComm1.CommPort)
                 Main.Close()
                 Dim Again As DRADEREX_Term = Ui.StartMainForm(Fresh:=False)
                 Assert.Equal("19200,n,8,1", Again.MSComm1.Settings)
@@ -307,13 +343,15 @@ Public Class TerminalTests
         Assert.Equal(True, Global.SyvoTra.SyvoTra.EX_Security_On_Off("here"))
         SecurityActive = ""
         Assert.Null(Global.SyvoTra.SyvoTra.EX_Security_On_Off("here"))
-        ' The kernel32 stand-in reports the running kernel's version on the NT platform.
-        Dim Major As Integer = Environment.OSVersion.Version.Major
-        Assert.Equal(If(Major = 4, 1, If(Major = 5, CType(2, Object), Nothing)), Global.SyvoTra.SyvoTra.OPERATING_SYSTEM())
-        Assert.Equal(If(Major = 4 Or Major = 5, CType(Major = 5, Object), Nothing), Global.SyvoTra.SyvoTra.OPERATING_SYSTEM("Windows 2000"))
+        ' The kernel32 stand-in reports the running kernel's version on the NT platform: 4 is NT4,
+        ' 5.0 is 2000, and 5.1 and later are XP, in GlobalModule's codes.
+        Dim Version As Version = Environment.OSVersion.Version
+        Dim Code As Short = If(Version.Major = 4, GlobalModule.OPERATING_SYSTEM_WIN_NT4, If(Version.Major = 5 And Version.Minor = 0, GlobalModule.OPERATING_SYSTEM_WIN_2000, If(Version.Major >= 5, GlobalModule.OPERATING_SYSTEM_WIN_XP, 0S)))
+        Assert.Equal(If(Version.Major >= 4, CType(CInt(Code), Object), Nothing), Global.SyvoTra.SyvoTra.OPERATING_SYSTEM())
+        Assert.Equal(If(Version.Major = 4 Or Version.Major = 5, CType(Code = GlobalModule.OPERATING_SYSTEM_WIN_2000, Object), Nothing), Global.SyvoTra.SyvoTra.OPERATING_SYSTEM("Windows 2000"))
         gOperatingSystem = 9
         Pass_Settings()
-        Assert.Equal(If(Major = 4, 1S, If(Major = 5, 2S, 0S)), gOperatingSystem)
+        Assert.Equal(Code, gOperatingSystem)
     End Sub
 End Class
 
