@@ -4,7 +4,7 @@ using System.Threading;
 
 namespace vbalProgBarLib6
 {
-	[ComVisible(false), ComEventInterface(typeof(__vbalProgressBar), typeof(__vbalProgressBar_EventProvider)), TypeLibType(16)]
+	[ComVisible(false), ComEventInterface(typeof(__vbalProgressBar), typeof(__vbalProgressBar_EventProvider)), TypeLibType(TypeLibTypeFlags.FHidden)]
 	public interface __vbalProgressBar_Event
 	{
 		event __vbalProgressBar_DrawEventHandler Draw;

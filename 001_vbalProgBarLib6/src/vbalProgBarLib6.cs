@@ -27,8 +27,6 @@ namespace vbalProgBarLib6
 
 		internal __vbalProgressBar_SinkHelper()
 		{
-			m_dwCookie = 0;
-			m_DrawDelegate = null;
 		}
 	}
 	internal sealed partial class __vbalProgressBar_EventProvider : __vbalProgressBar_Event, IDisposable
@@ -41,10 +39,8 @@ namespace vbalProgBarLib6
 
 		private void Init()
 		{
-			IConnectionPoint point = null;
-			Guid riid = new Guid(561327035, -18796, 16823, 183, 185, 122, 179, 56, 117, 204, 118);
-			m_ConnectionPointContainer.FindConnectionPoint(ref riid, out point);
-			m_ConnectionPoint = (IConnectionPoint)point;
+			Guid riid = typeof(__vbalProgressBar).GUID;
+			m_ConnectionPointContainer.FindConnectionPoint(ref riid, out m_ConnectionPoint);
 			m_aEventSinkHelpers = new ArrayList();
 		}
 
@@ -58,9 +54,7 @@ namespace vbalProgBarLib6
 					Init();
 				}
 				__vbalProgressBar_SinkHelper sink = new __vbalProgressBar_SinkHelper();
-				int cookie = 0;
-				m_ConnectionPoint.Advise(sink, out cookie);
-				sink.m_dwCookie = cookie;
+				m_ConnectionPoint.Advise(sink, out sink.m_dwCookie);
 				sink.m_DrawDelegate = handler;
 				m_aEventSinkHelpers.Add(sink);
 			}
@@ -81,7 +75,7 @@ namespace vbalProgBarLib6
 					for (int num = 0; num < count; num++)
 					{
 						__vbalProgressBar_SinkHelper sinkHelper = (__vbalProgressBar_SinkHelper)m_aEventSinkHelpers[num];
-						if (sinkHelper.m_DrawDelegate != null && sinkHelper.m_DrawDelegate.Equals((object)handler))
+						if (sinkHelper.m_DrawDelegate != null && sinkHelper.m_DrawDelegate.Equals(handler))
 						{
 							m_aEventSinkHelpers.RemoveAt(num);
 							m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
@@ -147,7 +141,7 @@ namespace vbalProgBarLib6
 		epbtvVCenter,
 		epbtvBottom
 	}
-	[ComImport, Guid("21752BBB-B694-41B7-B7B9-7AB33875CC76"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(4240)]
+	[ComImport, Guid("21752BBB-B694-41B7-B7B9-7AB33875CC76"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
 	public interface __vbalProgressBar
 	{
 		[DispId(1), MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), PreserveSig]
@@ -155,7 +149,7 @@ namespace vbalProgBarLib6
 	}
 	[ComVisible(false)]
 	public delegate void __vbalProgressBar_DrawEventHandler([In] int hdc, [In] int lLeft, [In] int lTop, [In] int lWidth, [In] int lHeight, [In] bool bDoDefault);
-	[ComImport, Guid("EE871DA8-0D7F-4DB3-862F-C9259D87E682"), TypeLibType(4304)]
+	[ComImport, Guid("EE871DA8-0D7F-4DB3-862F-C9259D87E682"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
 	public interface _vbalProgressBar
 	{
 		[SpecialName, MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(1745027080)]
@@ -224,7 +218,7 @@ namespace vbalProgBarLib6
 		[SpecialName, MethodImpl(MethodImplOptions.InternalCall, MethodCodeType = MethodCodeType.Runtime), DispId(1745027072)]
 		void set_Picture([In][Out][MarshalAs(UnmanagedType.Interface)] ref IPicture p0);
 	}
-	[ComImport, Guid("3F548AAD-127C-42FC-943C-BA497AAC4AE2"), TypeLibType(32), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("vbalProgBarLib6.__vbalProgressBar\0\0")]
+	[ComImport, Guid("3F548AAD-127C-42FC-943C-BA497AAC4AE2"), TypeLibType(TypeLibTypeFlags.FControl), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("vbalProgBarLib6.__vbalProgressBar\0\0")]
 	public class vbalProgressBarClass : _vbalProgressBar, vbalProgressBar, __vbalProgressBar_Event
 	{
 		public virtual extern event __vbalProgressBar_DrawEventHandler Draw;
