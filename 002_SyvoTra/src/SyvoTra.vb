@@ -146,37 +146,37 @@ Module SyvoTra
     ''' <summary>
     ''' Any value other than DBNull or Nothing is returned unchanged.
     ''' </summary>
-    Public Function Nz(ByVal Booscher As Object) As Object
-        If Booscher Is System.DBNull.Value Then
-            If TypeName(Booscher) = "String" Then
+    Public Function Nz(ByVal Value As Object) As Object
+        If Value Is System.DBNull.Value Then
+            If TypeName(Value) = "String" Then
                 Nz = ""
-            ElseIf TypeName(Booscher) = "Boolean" Then
+            ElseIf TypeName(Value) = "Boolean" Then
                 Nz = 0
-            ElseIf TypeName(Booscher) = "Integer" Then
+            ElseIf TypeName(Value) = "Integer" Then
                 Nz = 0
-            ElseIf TypeName(Booscher) = "Double" Then
+            ElseIf TypeName(Value) = "Double" Then
                 Nz = 0
-            ElseIf TypeName(Booscher) = "Long" Then
+            ElseIf TypeName(Value) = "Long" Then
                 Nz = 0
-            ElseIf TypeName(Booscher) = "Date" Then
+            ElseIf TypeName(Value) = "Date" Then
                 Nz = Nothing
             End If
-        ElseIf Booscher Is Nothing Then
-            If TypeName(Booscher) = "String" Then
+        ElseIf Value Is Nothing Then
+            If TypeName(Value) = "String" Then
                 Nz = ""
-            ElseIf TypeName(Booscher) = "Boolean" Then
+            ElseIf TypeName(Value) = "Boolean" Then
                 Nz = 0
-            ElseIf TypeName(Booscher) = "Integer" Then
+            ElseIf TypeName(Value) = "Integer" Then
                 Nz = 0
-            ElseIf TypeName(Booscher) = "Double" Then
+            ElseIf TypeName(Value) = "Double" Then
                 Nz = 0
-            ElseIf TypeName(Booscher) = "Long" Then
+            ElseIf TypeName(Value) = "Long" Then
                 Nz = 0
-            ElseIf TypeName(Booscher) = "Date" Then
+            ElseIf TypeName(Value) = "Date" Then
                 Nz = Nothing
             End If
         Else
-            Nz = Booscher
+            Nz = Value
         End If
     End Function
 

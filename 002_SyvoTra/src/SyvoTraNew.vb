@@ -14,12 +14,12 @@ Partial Public Class SyvoTraNew
     Const REMARK As String = "'"
 
     Dim InSize24(127, 50) As Byte
-    Dim KeYing, Aborting, DownLoading As Boolean
+    Dim Keying, Aborting, DownLoading As Boolean
     Dim GotCR, GotLF, GotCTRL_C As Boolean
-    Dim GetingResult, NoShow, PartyLine, Recalling As Boolean
-    Dim SomeError, ScaNNing, TimedOut, TXing As Boolean
+    Dim GettingResult, NoShow, PartyLine, Recalling As Boolean
+    Dim SomeError, Scanning, TimedOut, TXing As Boolean
     Dim AxisNumber, SinVersion, SinType As Integer
-    Dim File_Name, CommandLine, ScraTch As String
+    Dim File_Name, CommandLine, Scratch As String
     Dim Model, NameList, WorkingAxis, RXbuffer As String
     Dim SinMode, Received1 As String
     ''' <summary>
@@ -34,12 +34,12 @@ Partial Public Class SyvoTraNew
 
     Private Sub AMShome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AMShome.Click
         FrmWebConnection.StepControl("www.motion-vendor.example")
-        KeYing = False
+        Keying = False
     End Sub
 
     Private Sub ClearScreenbutton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ClearScreenbutton.Click
         ClearScreen()
-        KeYing = False
+        Keying = False
     End Sub
 
     Private Sub ClearScreen()
@@ -106,7 +106,7 @@ Partial Public Class SyvoTraNew
     Private Sub MOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MOpen.Click
 
 
-        KeYing = False
+        Keying = False
         openAfile()
         Check_Error()
         SomeError = False
@@ -471,13 +471,13 @@ Partial Public Class SyvoTraNew
     End Sub
 
     ''' <summary>
-    ''' ScraTch is cleared before each exchange, and leftover flags become a status message
+    ''' Scratch is cleared before each exchange, and leftover flags become a status message
     ''' afterwards.
     ''' </summary>
     Private Sub DoXchDo(ByRef Cmd As String)
 
         Cursor.Current = Windows.Forms.Cursors.WaitCursor
-        ScraTch = ""
+        Scratch = ""
         doXchange(Cmd)
         Check_Error()
         Cursor.Current = Windows.Forms.Cursors.Default
@@ -487,7 +487,7 @@ Partial Public Class SyvoTraNew
     Private Sub doXchange(ByRef Comd As String)
 
         Dim TmpChr, AxNam As String
-        Dim Lopp As Object
+        Dim Position As Object
         Dim TmpNum As Short
 
         ' An empty command only sends a LF, and only when there is no intelligent adapter. No
@@ -524,12 +524,12 @@ Partial Public Class SyvoTraNew
                 Wait(10)
                 RXbuffer = ""
                 RslTimer = 100
-                For Lopp = 1 To Len(Comd)
+                For Position = 1 To Len(Comd)
                     LightTX()
                     RslTimer = 500
                     RXbuffer = ""
 
-                    TmpChr = Mid(Comd, CInt(Lopp), 1)
+                    TmpChr = Mid(Comd, Position, 1)
                     Xmit(TmpChr)
 
                     Do While RXbuffer = ""
@@ -538,7 +538,7 @@ Partial Public Class SyvoTraNew
                         If Aborting Then Exit Sub
                     Loop
                     RslTimer = 0
-                Next Lopp
+                Next Position
 
             End If
 
@@ -557,13 +557,13 @@ Partial Public Class SyvoTraNew
     Private Sub ShowData(ByRef Dtas As String)
         Dim TmpHex As Short
         Dim OneChar As String
-        Dim Loopp1, Loopp2 As Short
+        Dim Column, Position As Short
 
         If Dtas = "" Then Exit Sub
 
-        For Loopp2 = 1 To Len(Dtas)
+        For Position = 1 To Len(Dtas)
 
-            OneChar = Mid(Dtas, CInt(Loopp2), 1)
+            OneChar = Mid(Dtas, Position, 1)
 
             ' Characters above 127 are blanked before being matched.
             TmpHex = Asc(OneChar)
@@ -590,9 +590,9 @@ Partial Public Class SyvoTraNew
                         GotCR = False
                         LineLen = 0
                     Else
-                        For Loopp1 = 1 To CShort(LineLen)
+                        For Column = 1 To LineLen
                             ShowData1(" ")
-                        Next Loopp1
+                        Next Column
                         GotCR = False
                     End If
                     Term.Focus()
@@ -646,7 +646,7 @@ Partial Public Class SyvoTraNew
 
             End Select
 
-        Next Loopp2
+        Next Position
 
         ' The check runs once per chunk, so a line can pass 65 characters inside one chunk before
         ' it is broken.
@@ -689,7 +689,7 @@ Partial Public Class SyvoTraNew
 
     Private Sub GetResult(ByRef tot As Integer)
         ' poll for result on all axes..
-        Dim Loopp As Short
+        Dim Position As Short
 
         SetTimeout(tot)
 
@@ -700,7 +700,7 @@ Partial Public Class SyvoTraNew
         LightTX()
 
         RXbuffer = ""
-        GetingResult = True
+        GettingResult = True
 
         ' The prompt depends on the adapter: LF for types 8 and 9, CR for 10, and CR for 11 except
         ' while scanning. Other types send nothing and just wait.
@@ -713,30 +713,30 @@ Partial Public Class SyvoTraNew
             Case 10
                 Xmit(Chr(13)) 'party line, only first axis
             Case 11
-                If Not ScaNNing Then Xmit(Chr(13)) 'any axis
+                If Not Scanning Then Xmit(Chr(13)) 'any axis
         End Select
-        GetingResult = True
-        Do While GetingResult
+        GettingResult = True
+        Do While GettingResult
             System.Windows.Forms.Application.DoEvents()
             If TimedOut Then SomeError = True
             ' On error or abort the loop exits before parsing, so result is not updated.
-            If SomeError Or Aborting Then GetingResult = False : Exit Sub
+            If SomeError Or Aborting Then GettingResult = False : Exit Sub
         Loop
 
         timeout.Enabled = False
 
         ' The result is the number starting at the first digit in the reply: "A 123" gives 123. A
         ' reply with no digit leaves result at its previous value.
-        For Loopp = 1 To Len(RXbuffer)
+        For Position = 1 To Len(RXbuffer)
 
-            If InStr(Numbers, Mid(RXbuffer, CInt(Loopp), 1)) Then
-                result = Val(Mid(RXbuffer, CInt(Loopp)))
+            If InStr(Numbers, Mid(RXbuffer, Position, 1)) Then
+                result = Val(Mid(RXbuffer, Position))
                 Exit For
             End If
 
 
             'we don't want a "bell" to be the answer ....
-        Next Loopp
+        Next Position
 
         Cursor.Current = Windows.Forms.Cursors.Default
 

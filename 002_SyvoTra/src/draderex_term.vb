@@ -26,7 +26,7 @@ Partial Friend Class DRADEREX_Term
 	Dim SinMode As String ' PartyLine or not
     Dim RXbuffer As String
     Dim Recalling As Boolean ' Names Saved in SIN11, re-use for SIN-9
-	Dim KeYing As Boolean ' Indicates if editing of term screen
+	Dim Keying As Boolean ' Indicates if editing of term screen
 	Dim DownLoading As Boolean
 	Dim DownLoadingdt As Boolean = False 'indicates if Dumb terminal
 	Dim CurSer As Integer ' Position of cursor in term
@@ -38,7 +38,7 @@ Partial Friend Class DRADEREX_Term
     Dim Aborting As Boolean
     Dim SomeError As Boolean
 	Dim GotCTRL_C As Boolean
-	Dim GetingResult As Boolean
+	Dim GettingResult As Boolean
 	Dim NameList As String
 	'Contains names of controllers on the party line
 	Dim result As Integer
@@ -62,19 +62,19 @@ Partial Friend Class DRADEREX_Term
 	Const REMARK As String = "'" 'Marks a remark in command files
 	
 	
-	Dim ScraTch As String
-	Dim ScaNNing As Boolean
+	Dim Scratch As String
+	Dim Scanning As Boolean
 	
 	Private Sub AMShome_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles AMShome.Click
 		System.Diagnostics.Process.Start("http://www.motion-vendor.example")
-		KeYing = False
+		Keying = False
 	End Sub
 	Private Sub ClearScreenbutton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ClearScreenbutton.Click
 		ClearScreen()
-		KeYing = False
+		Keying = False
 	End Sub
 	Private Sub ManualPage_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ManualPage.Click
-		KeYing = False
+		Keying = False
 		System.Diagnostics.Process.Start("http://www.motion-vendor.example/manual")
 	End Sub
 	''' <summary>
@@ -166,7 +166,7 @@ Partial Friend Class DRADEREX_Term
         End If
     End Sub
     Public Sub Mgetnv_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Mgetnv.Click
-        KeYing = False
+        Keying = False
         ReadAllNV()
         SetHeader()
     End Sub
@@ -187,7 +187,7 @@ Partial Friend Class DRADEREX_Term
 
             Aborting = False
             Status.Text = ""
-            KeYing = False
+            Keying = False
             SomeError = False
 
             Aeditor.Show()
@@ -281,7 +281,7 @@ Partial Friend Class DRADEREX_Term
 	Private Sub startSIN8()
 		' attempts to find sin-8 controllers
 		Dim SMCID As String
-		Dim axix As Integer
+		Dim axis As Integer
 		
         On Error Resume Next
         SinType = 8
@@ -297,9 +297,9 @@ Partial Friend Class DRADEREX_Term
 
         ' All 52 names are polled in turn. Each pass waits 60 ms for an answer and 100 ms after
         ' the line feed, so a full scan takes at least about 8 seconds.
-        For axix = 1 To Len(GoodNames)
+        For axis = 1 To Len(GoodNames)
             NoShow = True
-            SMCID = Mid(GoodNames, axix, 1)
+            SMCID = Mid(GoodNames, axis, 1)
 
             Xmit(SMCID)
             Received1 = ""
@@ -321,7 +321,7 @@ Partial Friend Class DRADEREX_Term
 
             If Aborting = True Then Exit For
 
-        Next axix
+        Next axis
 
         Term.Text = ""
         NoShow = False
@@ -483,10 +483,10 @@ Partial Friend Class DRADEREX_Term
 
         Dim Kee As String
         Dim AscKee As Short
-        Dim ScaN As Short
+        Dim Scan As Short
         If Dtas = "" Then Exit Sub
-        For ScaN = 1 To Len(Dtas)
-            Kee = Mid(Dtas, ScaN, 1)
+        For Scan = 1 To Len(Dtas)
+            Kee = Mid(Dtas, Scan, 1)
             AscKee = Asc(Kee)
 
             'Some port expanders transmit two bytes for some responses,
@@ -568,7 +568,7 @@ Partial Friend Class DRADEREX_Term
 
             End Select
 
-        Next ScaN
+        Next Scan
 
         ' This is checked once per chunk, not per character, so a single chunk can run past 65
         ' columns before the break is forced.
@@ -805,7 +805,7 @@ Partial Friend Class DRADEREX_Term
 
     End Sub
     Public Sub About_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles about.Click
-		KeYing = False
+		Keying = False
 		MsgBox("DRADEREX COCKPIT Version 1.2" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "This program can be used to interface with the DRADEREX motion control products" & Chr(13) & Chr(10) & "via the SIN-7, 8, 9 passive and SIN-10, 11 intelligent adapters. It also" & Chr(13) & Chr(10) & "provides functionality to download programs to the DRADEREX controllers." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Example Motion Controls, Inc. 11/2009", MsgBoxStyle.OkOnly, Nothing)
 	End Sub
 	''' <summary>
@@ -991,7 +991,7 @@ Partial Friend Class DRADEREX_Term
         LightTX()
 
         RXbuffer = ""
-        GetingResult = True
+        GettingResult = True
 
         ' The terminator that asks for the answer depends on the adapter: a line feed for types 8
         ' and 9, a carriage return for 10 and 11, and nothing for type 11 while scanning.
@@ -1014,17 +1014,17 @@ Partial Friend Class DRADEREX_Term
             Case 11
 
 
-                If Not ScaNNing Then Xmit(Chr(13))
+                If Not Scanning Then Xmit(Chr(13))
         End Select
 
-        GetingResult = True
+        GettingResult = True
 
-        Do While GetingResult
+        Do While GettingResult
             'this is set false in the OnComm handler
             'after it detects the result code
             Application.DoEvents()
             If TimedOut Then SomeError = True
-            If SomeError Or Aborting Then GetingResult = False : Exit Sub
+            If SomeError Or Aborting Then GettingResult = False : Exit Sub
 
         Loop
         timeout.Enabled = False
@@ -1049,14 +1049,14 @@ Partial Friend Class DRADEREX_Term
         TxLED.BackColor = System.Drawing.ColorTranslator.FromOle(LedOffColor)
         Application.DoEvents()
         ' The receive LED stays lit while a result is awaited.
-        If GetingResult = False Then
+        If GettingResult = False Then
             RxLED.BackColor = System.Drawing.ColorTranslator.FromOle(LedOffColor)
         End If
     End Sub
 
     Private Sub mEND_Click()
 
-        KeYing = False
+        Keying = False
 
         SetHeader()
 
@@ -1072,10 +1072,10 @@ Partial Friend Class DRADEREX_Term
     End Sub
     Public Sub Mevlaro_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Mevlaro.Click
         System.Diagnostics.Process.Start("http://www.motion-vendor.example")
-        KeYing = False
+        Keying = False
     End Sub
     Private Sub PartyButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PartyButton.Click
-        KeYing = False
+        Keying = False
         Status.Text = "Scanning for axis"
 
         Recalling = False
@@ -1085,7 +1085,7 @@ Partial Friend Class DRADEREX_Term
         SetHeader()
     End Sub
     Private Sub RecallSin11_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RecallSin11.Click
-        KeYing = False
+        Keying = False
         Recalling = True
         Status.Text = "Recalling axis"
         StartParty()
@@ -1095,7 +1095,7 @@ Partial Friend Class DRADEREX_Term
         SetHeader()
     End Sub
     Private Sub Reset_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Reset_Renamed.Click
-        KeYing = False
+        Keying = False
 
         GotCTRL_C = False
         Status.Text = "Resetting"
@@ -1114,7 +1114,7 @@ Partial Friend Class DRADEREX_Term
 
         Cursor.Current = Cursors.WaitCursor
 
-        ScraTch = ""
+        Scratch = ""
 
         doXchange(Cmd)
         Check_Error()
@@ -1126,7 +1126,7 @@ Partial Friend Class DRADEREX_Term
 
         Cursor.Current = Cursors.WaitCursor
 
-        ScraTch = ""
+        Scratch = ""
 
         doXchangedt(Cmd)
         Check_Error()
@@ -1229,7 +1229,7 @@ Partial Friend Class DRADEREX_Term
         Reset2Sin()
 
         NoShow = True
-        ScaNNing = True
+        Scanning = True
         SetTimeout(1000)
 
         Select Case SinType
@@ -1280,14 +1280,14 @@ Partial Friend Class DRADEREX_Term
 
             Case Else
 
-                ScaNNing = False
+                Scanning = False
 
                 Exit Sub
         End Select
 
         LightTX()
 
-        ScaNNing = False
+        Scanning = False
         NoShow = False
         If TimedOut Then Exit Sub
 
@@ -1453,14 +1453,14 @@ Partial Friend Class DRADEREX_Term
         End If
     End Sub
     Public Sub MFileExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MFileExit.Click
-        KeYing = False
+        Keying = False
 
         Me.Close()
 
     End Sub
     Public Sub MOpen_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MOpen.Click
         On Error Resume Next
-        KeYing = False
+        Keying = False
 
         openAfile()
 
@@ -1550,7 +1550,7 @@ Partial Friend Class DRADEREX_Term
 
     Public Sub Medit_file_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Medit_file.Click
 
-        KeYing = False
+        Keying = False
         Aeditor.Show()
         Aeditor.Activate()
 
@@ -1558,7 +1558,7 @@ Partial Friend Class DRADEREX_Term
     End Sub
 
     Public Sub mdownload_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mDownLoad.Click
-        KeYing = False
+        Keying = False
         ' DownLoading guards against a second download started through DoEvents while one is
         ' running.
         If DownLoading Then
@@ -1702,7 +1702,7 @@ L0:
     End Sub
     Public Sub MSettings_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MSettings.Click
 
-        KeYing = False
+        Keying = False
 
         frmConfigScrn.ShowDialog()
         Term.Focus()
@@ -1721,7 +1721,7 @@ L0:
         End If
     End Sub
     Private Sub StartSIN9_button_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles StartSIN9_button.Click
-        KeYing = False
+        Keying = False
         SinType = 9
         StartSIN9_button.Enabled = False
         StartParty()
@@ -1731,7 +1731,7 @@ L0:
         SetHeader()
     End Sub
     Private Sub StartSIN8_button_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles StartSIN8_button.Click
-        KeYing = False
+        Keying = False
         Status.Text = "Scanning Axis"
         SinType = 8
         StartSIN8_button.Enabled = False
@@ -1829,7 +1829,7 @@ L0:
         SysError.Text = ""
 
         Kee = Chr(KeyAscii)
-        KeYing = True
+        Keying = True
 
         ' Escape and Ctrl-C are still sent to the port. They also set Aborting, which ends running
         ' wait loops, and GotCTRL_C, which EchoTimeout_Tick turns into a full reset on its next
@@ -1943,11 +1943,11 @@ L0:
             Case MSCommLib.OnCommConstants.comEvReceive
                 Received1 = CStr(MSComm1.Input)
 
-                ' KeYing must be False for any exchange that waits on a reply. While it is True,
+                ' Keying must be False for any exchange that waits on a reply. While it is True,
                 ' every chunk goes straight to the screen and RXbuffer is never filled, so the
                 ' echo and result loops run until the time out. Every menu and button handler
                 ' clears it for this reason.
-                If KeYing Then
+                If Keying Then
 
                     ShowData(Received1)
                     'List the local response to keystrokes
@@ -1957,19 +1957,19 @@ L0:
                     ' doXchangedt can move on to its next character.
                     If DownLoadingdt Then
                         RXbuffer = RXbuffer & Received1
-                        GetingResult = False
+                        GettingResult = False
 
                     End If
-                    ScraTch = ScraTch & Received1
+                    Scratch = Scratch & Received1
 
                     ' RXbuffer only collects data on a party line, during a scan, or (above) in a
-                    ' dumb-terminal download; otherwise input is only shown. GetingResult drops
+                    ' dumb-terminal download; otherwise input is only shown. GettingResult drops
                     ' once a line feed has arrived, and that ends the wait in GetResult.
-                    If PartyLine Or ScaNNing Then
+                    If PartyLine Or Scanning Then
 
 
                         RXbuffer = RXbuffer & Received1
-                        If InStr(RXbuffer, Chr(10)) Then GetingResult = False
+                        If InStr(RXbuffer, Chr(10)) Then GettingResult = False
 
 
                     Else

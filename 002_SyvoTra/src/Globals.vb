@@ -1,6 +1,6 @@
 Option Strict Off
 Option Explicit On
-Module globals_Renamed
+Module Globals
     Public Variables As Object
 	Public time As Integer
 	Public RslTimer As Integer
