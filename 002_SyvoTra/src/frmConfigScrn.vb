@@ -34,66 +34,66 @@ Friend Class frmConfigScrn
     ''' so it still appears in the list. Cancel opens it again.
     ''' </summary>
     Private Sub frmConfigScrn_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-1:    On Error Resume Next
-      WasOpen = DRADEREX_Term.MSComm1.PortOpen
-2:    If DRADEREX_Term.MSComm1.PortOpen Then
-3:        DRADEREX_Term.MSComm1.PortOpen = False
-4:    End If
-5:
-6:    lstRate.Items.Add(("300"))
-7:    lstRate.Items.Add(("1200"))
-8:    lstRate.Items.Add(("2400"))
-9:    lstRate.Items.Add(("4800"))
-10:    lstRate.Items.Add(("9600"))
-11:    lstRate.Items.Add(("19200"))
-12:    lstRate.Items.Add(("38400"))
-13:    lstRate.Items.Add(("57600"))
-14:    lstRate.Items.Add(("115200"))
-15:
-16:    Info.Text = "Serial Port Settings:" & Chr(13) & Chr(10) & "Data Bits = 8" & Chr(13) & Chr(10) & "Stop Bits = 1" & Chr(13) & Chr(10) & "Parity = None" & Chr(13) & Chr(10) & "Handshake = None"
-17:
-18:
-19:    Dim I As Object
-20:    Dim A As String
-21:    I = InStr(DRADEREX_Term.MSComm1.Settings, ",")
-22:    A = VB.Left(DRADEREX_Term.MSComm1.Settings, I - 1)
-23:    Select Case Val(A)
-           ' The cases follow the order the rates were added to lstRate. The rate is the text
-           ' before the first comma, e.g. "9600,n,8,1" gives 9600. Any unlisted rate selects index
-           ' 4 (9600).
-           Case 300
-25:            lstRate.SelectedIndex = 0
-26:
-27:        Case 1200
-28:            lstRate.SelectedIndex = 1
-29:        Case 2400
-30:            lstRate.SelectedIndex = 2
-31:
-32:        Case 4800
-33:            lstRate.SelectedIndex = 3
-34:
-35:        Case 9600
-36:            lstRate.SelectedIndex = 4
-37:
-38:        Case 19200
-39:            lstRate.SelectedIndex = 5
-40:
-41:        Case 38400
-42:            lstRate.SelectedIndex = 6
-43:
-44:        Case 57600
-45:            lstRate.SelectedIndex = 7
-46:
-47:        Case 115200
-48:            lstRate.SelectedIndex = 8
-49:        Case Else
-50:            lstRate.SelectedIndex = 4
-51:
-52:    End Select
-53:
-54:    OldPort = DRADEREX_Term.MSComm1.CommPort
-55:    ListComports()
-56:    lstCommPort.SelectedIndex = OldPort
+        On Error Resume Next
+        WasOpen = DRADEREX_Term.MSComm1.PortOpen
+        If DRADEREX_Term.MSComm1.PortOpen Then
+            DRADEREX_Term.MSComm1.PortOpen = False
+        End If
+
+        lstRate.Items.Add("300")
+        lstRate.Items.Add("1200")
+        lstRate.Items.Add("2400")
+        lstRate.Items.Add("4800")
+        lstRate.Items.Add("9600")
+        lstRate.Items.Add("19200")
+        lstRate.Items.Add("38400")
+        lstRate.Items.Add("57600")
+        lstRate.Items.Add("115200")
+
+        Info.Text = "Serial Port Settings:" & vbCrLf & "Data Bits = 8" & vbCrLf & "Stop Bits = 1" & vbCrLf & "Parity = None" & vbCrLf & "Handshake = None"
+
+
+        Dim I As Object
+        Dim A As String
+        I = InStr(DRADEREX_Term.MSComm1.Settings, ",")
+        A = VB.Left(DRADEREX_Term.MSComm1.Settings, I - 1)
+        Select Case Val(A)
+            ' The cases follow the order the rates were added to lstRate. The rate is the text
+            ' before the first comma, e.g. "9600,n,8,1" gives 9600. Any unlisted rate selects index
+            ' 4 (9600).
+            Case 300
+                lstRate.SelectedIndex = 0
+
+            Case 1200
+                lstRate.SelectedIndex = 1
+            Case 2400
+                lstRate.SelectedIndex = 2
+
+            Case 4800
+                lstRate.SelectedIndex = 3
+
+            Case 9600
+                lstRate.SelectedIndex = 4
+
+            Case 19200
+                lstRate.SelectedIndex = 5
+
+            Case 38400
+                lstRate.SelectedIndex = 6
+
+            Case 57600
+                lstRate.SelectedIndex = 7
+
+            Case 115200
+                lstRate.SelectedIndex = 8
+            Case Else
+                lstRate.SelectedIndex = 4
+
+        End Select
+
+        OldPort = DRADEREX_Term.MSComm1.CommPort
+        ListComports()
+        lstCommPort.SelectedIndex = OldPort
     End Sub
 	
 	''' <summary>
@@ -121,12 +121,11 @@ Friend Class frmConfigScrn
         Dim I As Integer
         Dim SA As SECURITY_ATTRIBUTES
 
-        If Val(CStr(Port)) > 0 Then
-            ' The 3, 3 and &H80 are FILE_SHARE_READ Or FILE_SHARE_WRITE, OPEN_EXISTING and
-            ' FILE_ATTRIBUTE_NORMAL. Access 0 only tests that the device can be opened. A port
-            ' held by another program fails here.
-            I = CreateFile("\\.\COM" & CStr(Port), 0, 3, SA, 3, &H80, 0)
-            If I Then CloseHandle((I))
+        If Port > 0 Then
+            ' Access 0 only tests that the device can be opened. A port held by another program
+            ' fails here.
+            I = CreateFile("\\.\COM" & CStr(Port), 0, FILE_SHARE_READ Or FILE_SHARE_WRITE, SA, OPEN_EXISTING, FILE_ATTRIBUTE_NORMAL, 0)
+            If I Then CloseHandle(I)
 
             ' A failed CreateFile returns -1, so only a positive handle counts as present.
             COMCheckPort = (I > 0)
