@@ -28,7 +28,7 @@ Partial Friend Class Aeditor
         Else
             Dim Q As Integer
             ' DefaultButton2 makes No the default, so pressing Enter closes without saving.
-            Q = MsgBox("Changes have been made" & vbCrLf & "Select Y to save", CType(MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, MsgBoxStyle))
+            Q = MsgBox("Changes have been made" & vbCrLf & "Select Y to save", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2)
             If Q = MsgBoxResult.Yes Then
                 SaveIt_click()
             End If
@@ -42,7 +42,7 @@ Partial Friend Class Aeditor
         Else
             Changed = True
             ' No is the default button and discards the changes; Cancel keeps the form open.
-            Q = MsgBox("Changes have not been saved " & vbCrLf & "Save now or No to abandon? ", CType(MsgBoxStyle.Exclamation + MsgBoxStyle.YesNoCancel + MsgBoxStyle.DefaultButton2, MsgBoxStyle))
+            Q = MsgBox("Changes have not been saved " & vbCrLf & "Save now or No to abandon? ", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNoCancel + MsgBoxStyle.DefaultButton2)
             If Q = MsgBoxResult.Yes Then
                 SaveIt_click()
                 ' If Save As is cancelled or refuses empty text, the text still differs from
@@ -70,8 +70,7 @@ Partial Friend Class Aeditor
         CommonDialog1Open.CheckFileExists = True
         CommonDialog1Open.DefaultExt = "SMC"
         CommonDialog1Open.Filter = "SMC files|*.SMC|All files|*.*"
-        Dim dialogResult_Renamed As DialogResult = CommonDialog1Open.ShowDialog()
-        If dialogResult_Renamed = Windows.Forms.DialogResult.Cancel Then
+        If CommonDialog1Open.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
             Exit Sub
         End If
         NF = FreeFile
@@ -180,7 +179,7 @@ ErrorHandler:
         'abandoned; Cancel keeps them.
         If Editor.Text <> OriginalTxt Then
             Dim Q As Integer
-            Q = MsgBox("Changes have not been saved " & vbCrLf & "Save now or No to abandon? ", CType(MsgBoxStyle.Exclamation + MsgBoxStyle.YesNoCancel + MsgBoxStyle.DefaultButton2, MsgBoxStyle))
+            Q = MsgBox("Changes have not been saved " & vbCrLf & "Save now or No to abandon? ", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNoCancel + MsgBoxStyle.DefaultButton2)
             If Q = MsgBoxResult.Cancel Then Exit Sub
             If Q = MsgBoxResult.Yes Then SaveIt_click()
             ' A save that was cancelled or failed keeps the text.
@@ -197,8 +196,7 @@ ErrorHandler:
         CommonDialog1Open.CheckFileExists = True
         CommonDialog1Open.DefaultExt = "SMC"
         CommonDialog1Open.Filter = "SMC files|*.SMC|All files|*.*"
-        Dim dialogResult_Renamed As DialogResult = CommonDialog1Open.ShowDialog()
-        If dialogResult_Renamed = Windows.Forms.DialogResult.Cancel Then
+        If CommonDialog1Open.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
             Exit Sub
         End If
         NF = FreeFile
@@ -262,8 +260,7 @@ ErrorHandler:
         CommonDialog1Save.OverwritePrompt = True
         CommonDialog1Save.DefaultExt = "SMC"
         CommonDialog1Save.Filter = "SMC files|*.SMC|All files|*.*"
-        Dim dialogResult_Renamed As DialogResult = CommonDialog1Save.ShowDialog()
-        If dialogResult_Renamed = Windows.Forms.DialogResult.Cancel Then
+        If CommonDialog1Save.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
             Exit Sub
         End If
         ' The chosen path is copied to the open dialog, which the write, OpenFile and the error

@@ -55,7 +55,7 @@ Friend Class Calculator
 		If Operator_Renamed = "-" Then Result = Operand1 - Operand2
 		If Operator_Renamed = "*" Then Result = Operand1 * Operand2
 		' A zero divisor skips the division, so Result keeps its default of 0 and 0 is shown.
-		If Operator_Renamed = "/" And Operand2 <> "0" Then Result = Operand1 / Operand2
+		If Operator_Renamed = "/" And Operand2 <> 0 Then Result = Operand1 / Operand2
 		
 		Display.Text = Result
 		ClearDisplay = True
