@@ -187,7 +187,6 @@ Module SyvoTra
         If SecurityActive = "D" Then
             EX_Security_On_Off = True
         End If
-        Exit Function
     End Function
 
    

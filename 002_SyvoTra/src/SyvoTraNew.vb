@@ -277,10 +277,10 @@ Partial Public Class SyvoTraNew
         Select Case SinType
 
             Case 10
-                LedOffColor = &HFF00
+                LedOffColor = GREEN
                 PartyButton.Visible = True
             Case 11
-                LedOffColor = &HFF00
+                LedOffColor = GREEN
                 PartyButton.Visible = True
                 If SinVersion = 1 Then RecallSin11.Visible = True
             Case Else
@@ -396,18 +396,18 @@ Partial Public Class SyvoTraNew
 
             Case 10
                 Status.Text = "SIN-10 was Found"
-                LedOffColor = &HFF00
+                LedOffColor = GREEN
                 PartyButton.Visible = True
 
             Case 11
                 Status.Text = "SIN-11 was Found"
-                LedOffColor = &HFF00
+                LedOffColor = GREEN
                 PartyButton.Visible = True
                 If SinVersion = 1 Then RecallSin11.Visible = True
 
             Case Else
                 Status.Text = "NO Intelligent Adapter was Found"
-                LedOffColor = &H80000007
+                LedOffColor = BLACK
                 StartSIN8_button.Visible = True
                 StartSIN9_button.Visible = True
                 SetHeader()
@@ -432,12 +432,12 @@ Partial Public Class SyvoTraNew
         Mode.Text = "Dumb Terminal Mode"
 
         NoShow = True
-        Xmit(Chr(3))
+        Xmit(Chr(ctrlC))
         Wait(50)
 
         Xmit(" ")
         Wait(20)
-        Xmit(Chr(3))
+        Xmit(Chr(ctrlC))
         Wait(50)
 
         NoShow = False
@@ -494,7 +494,7 @@ Partial Public Class SyvoTraNew
         ' result is collected.
         If Len(Comd) < 1 Then 'just RS232 echo test...
             If SinType < 10 Then
-                Xmit(Chr(10))
+                Xmit(Chr(LF))
             End If
         Else
             AxNam = Strings.Left(Comd, 1)
@@ -520,7 +520,7 @@ Partial Public Class SyvoTraNew
                 Xmit(Comd)
                 LightTX()
             Else  ' reset..
-                Xmit(Chr(10))
+                Xmit(Chr(LF))
                 Wait(10)
                 RXbuffer = ""
                 RslTimer = 100
@@ -571,7 +571,7 @@ Partial Public Class SyvoTraNew
 
             Select Case OneChar
 
-                Case Chr(8)
+                Case Chr(BS)
 
                     If LineLen > 0 Then
                         LineLen = LineLen - 1
@@ -582,7 +582,7 @@ Partial Public Class SyvoTraNew
 
                 ' After a LF with no CR before it, the new line is padded with LineLen spaces so
                 ' output continues in the same column. After a CR, the column restarts at 0.
-                Case Chr(10)
+                Case Chr(LF)
 
                     ShowData1(vbCrLf)
 
@@ -599,7 +599,7 @@ Partial Public Class SyvoTraNew
 
                 ' A CR only sets a flag. The next printable character erases the current LineLen
                 ' characters, so a bare CR followed by text rewrites the line.
-                Case Chr(13)
+                Case Chr(CR)
 
                     GotCR = True
                     Term.Focus()
@@ -707,13 +707,13 @@ Partial Public Class SyvoTraNew
         Select Case SinType
 
             Case 8
-                Xmit(Chr(10)) 'party line, only first axis
+                Xmit(Chr(LF)) 'party line, only first axis
             Case 9
-                Xmit(Chr(10)) 'party line, only first axis
+                Xmit(Chr(LF)) 'party line, only first axis
             Case 10
-                Xmit(Chr(13)) 'party line, only first axis
+                Xmit(Chr(CR)) 'party line, only first axis
             Case 11
-                If Not Scanning Then Xmit(Chr(13)) 'any axis
+                If Not Scanning Then Xmit(Chr(CR)) 'any axis
         End Select
         GettingResult = True
         Do While GettingResult

@@ -85,11 +85,11 @@ Partial Friend Class DRADEREX_Term
 		'Clear all communication buffers
 		If PartyLine Then
 			LightTX()
-			Xmit(Chr(27))
+			Xmit(Chr(ESC))
 			Wait(5)
 			
 			If SinType < 10 Then
-				Xmit(Chr(10))
+				Xmit(Chr(LF))
 			End If
 			Wait(5)
 		End If
@@ -113,8 +113,6 @@ Partial Friend Class DRADEREX_Term
 		If DownLoading Then HDR = HDR & " ->Loading"
 		Me.Text = "DRADEREX COCKPIT Version 1.2  " & HDR
 		SetButtons()
-		Exit Sub
-		
 	End Sub
 	''' <summary>
 	''' This turns Aborting and TimedOut into SomeError and clears them, so loops testing SomeError
@@ -179,7 +177,7 @@ Partial Friend Class DRADEREX_Term
             Exit Sub
         End If
         Flush()
-        Reply = MsgBox("Creating a An Image  of Axis -" & WorkingAxis & Chr(13) & Chr(10) & " This may take several minutes -Continue ? ", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2)
+        Reply = MsgBox("Creating a An Image  of Axis -" & WorkingAxis & vbCrLf & " This may take several minutes -Continue ? ", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2)
         If Reply = MsgBoxResult.Yes Then
             ClearScreen()
 
@@ -197,7 +195,7 @@ Partial Friend Class DRADEREX_Term
     Private Sub Prn2edit(ByRef txt As String)
         On Error Resume Next
         txt = Trim(txt)
-        Aeditor.Editor.Text = Aeditor.Editor.Text & txt & Chr(13) & Chr(10)
+        Aeditor.Editor.Text = Aeditor.Editor.Text & txt & vbCrLf
         prn(txt)
     End Sub
     Private Sub GetNVimage()
@@ -290,7 +288,7 @@ Partial Friend Class DRADEREX_Term
 
         LightTX()
 
-        Xmit(Chr(16))
+        Xmit(Chr(ctrlP))
 
         LightTX()
         Wait(10)
@@ -315,7 +313,7 @@ Partial Friend Class DRADEREX_Term
 
                 Status.Text = NameList
             End If
-            Xmit(Chr(10))
+            Xmit(Chr(LF))
             LightTX()
             Wait(10)
 
@@ -329,17 +327,12 @@ Partial Friend Class DRADEREX_Term
 		If Len(NameList) = 0 Then
             SinType = 0
         End If
-        
-        Exit Sub
-
     End Sub
     Private Sub LightRX()
 
         Blinker.Interval = 80
 
-        RxLED.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
-        Exit Sub
-
+        RxLED.BackColor = System.Drawing.ColorTranslator.FromOle(RED)
     End Sub
     ''' <summary>
     ''' A lit LED goes back to LedOffColor on the next Blinker tick, 80 ms later.
@@ -348,9 +341,7 @@ Partial Friend Class DRADEREX_Term
 
         Blinker.Interval = 80
 
-        TxLED.BackColor = System.Drawing.ColorTranslator.FromOle(&HFF)
-        Exit Sub
-
+        TxLED.BackColor = System.Drawing.ColorTranslator.FromOle(RED)
     End Sub
     Private Sub doXchange(ByRef Comd As String)
 
@@ -366,7 +357,7 @@ Partial Friend Class DRADEREX_Term
         ' An empty command only sends a line feed, and only for types below 10.
         If Len(Comd) < 1 Then
 
-            If SinType < 10 Then Xmit(Chr(10))
+            If SinType < 10 Then Xmit(Chr(LF))
             Exit Sub
 
         End If
@@ -395,7 +386,7 @@ Partial Friend Class DRADEREX_Term
             Xmit(Comd)
             LightTX()
         Else
-            Xmit(Chr(10))
+            Xmit(Chr(LF))
             Wait(10)
             RXbuffer = ""
             RslTimer = 100
@@ -432,7 +423,7 @@ Partial Friend Class DRADEREX_Term
         Dim n As Object
         If Len(Comd) < 1 Then
 
-            If SinType < 10 Then Xmit(Chr(10))
+            If SinType < 10 Then Xmit(Chr(LF))
             Exit Sub
 
         End If
@@ -460,7 +451,7 @@ Partial Friend Class DRADEREX_Term
             Wait(5)
             RslTimer = 0
         Next n
-        Xmit(Chr(13))
+        Xmit(Chr(CR))
         Wait(5)
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         NoShow = False
@@ -498,7 +489,7 @@ Partial Friend Class DRADEREX_Term
 
             Select Case (Kee)
 
-                Case Chr(8)
+                Case Chr(BS)
                     If LineLen > 0 Then
                         LineLen = LineLen - 1
                         ShowData1(Kee)
@@ -506,8 +497,8 @@ Partial Friend Class DRADEREX_Term
                 ' A line feed without a carriage return before it pads with LineLen spaces, so the
                 ' next text starts below where the line stopped. After a carriage return the
                 ' column restarts at zero.
-                Case Chr(10)
-                    ShowData1(Chr(13) & Chr(10))
+                Case Chr(LF)
+                    ShowData1(vbCrLf)
                     If GotCR Then
                         GotCR = False
                         LineLen = 0
@@ -522,7 +513,7 @@ Partial Friend Class DRADEREX_Term
                     Term.Focus()
 
 
-                Case Chr(13)
+                Case Chr(CR)
                     GotCR = True
                     Term.Focus()
 
@@ -574,12 +565,9 @@ Partial Friend Class DRADEREX_Term
         ' columns before the break is forced.
         If LineLen > 65 Then
             LineLen = 0
-            ShowData1(Chr(13) & Chr(10))
+            ShowData1(vbCrLf)
             Term.Focus()
         End If
-
-        Exit Sub
-
     End Sub
     Private Sub ShowData1(ByRef OneChar As String)
         'this is the only place that we write text to the term.
@@ -587,7 +575,6 @@ Partial Friend Class DRADEREX_Term
 
         ' NoShow hides output only here; ShowData still tracks columns and adapter codes.
         If NoShow Then Exit Sub
-        On Error Resume Next
         CurSer = Len(Term.Text)
 
 
@@ -601,7 +588,7 @@ Partial Friend Class DRADEREX_Term
         Term.SelectionStart = CurSer
         ' A backspace selects the last character and replaces it with the rest of the string,
         ' which is empty for a lone backspace, so one character is deleted.
-        If InStr(OneChar, Chr(8)) Then
+        If InStr(OneChar, Chr(BS)) Then
             Term.SelectionStart = CurSer - 1
             Term.SelectionLength = 1
             OneChar = Mid(OneChar, 2)
@@ -650,7 +637,7 @@ Partial Friend Class DRADEREX_Term
                 AxisNumber = k
                 Cline = ""
 
-                prn("Working Axis set to " & WorkingAxis & Chr(13) & Chr(10))
+                prn("Working Axis set to " & WorkingAxis & vbCrLf)
 
                 Exit Sub
             End If
@@ -712,14 +699,14 @@ Partial Friend Class DRADEREX_Term
 
                 k = Len(Term.Text)
                 If k > 2 Then
-                    Term.Text = VB.Left(Term.Text, k - 2) & REM_Text & Chr(13) & Chr(10)
+                    Term.Text = VB.Left(Term.Text, k - 2) & REM_Text & vbCrLf
                 End If
 
             End If
 
         Else
 
-            ShowData(" " & REM_Text & Chr(13) & Chr(10))
+            ShowData(" " & REM_Text & vbCrLf)
             'Display "ok." or "?" sent from the controller
             'on the NEXT LINE
 
@@ -786,14 +773,14 @@ Partial Friend Class DRADEREX_Term
 
                 k = Len(Term.Text)
                 If k > 2 Then
-                    Term.Text = VB.Left(Term.Text, k - 2) & REM_Text & Chr(13) & Chr(10)
+                    Term.Text = VB.Left(Term.Text, k - 2) & REM_Text & vbCrLf
                 End If
 
             End If
 
         Else
 
-            ShowData(" " & REM_Text & Chr(13) & Chr(10))
+            ShowData(" " & REM_Text & vbCrLf)
             'Display "ok." or "?" sent from the controller
             'on the NEXT LINE
 
@@ -806,7 +793,7 @@ Partial Friend Class DRADEREX_Term
     End Sub
     Public Sub About_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles about.Click
 		Keying = False
-		MsgBox("DRADEREX COCKPIT Version 1.2" & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "This program can be used to interface with the DRADEREX motion control products" & Chr(13) & Chr(10) & "via the SIN-7, 8, 9 passive and SIN-10, 11 intelligent adapters. It also" & Chr(13) & Chr(10) & "provides functionality to download programs to the DRADEREX controllers." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Example Motion Controls, Inc. 11/2009", MsgBoxStyle.OkOnly, Nothing)
+		MsgBox("DRADEREX COCKPIT Version 1.2" & vbCrLf & vbCrLf & "This program can be used to interface with the DRADEREX motion control products" & vbCrLf & "via the SIN-7, 8, 9 passive and SIN-10, 11 intelligent adapters. It also" & vbCrLf & "provides functionality to download programs to the DRADEREX controllers." & vbCrLf & vbCrLf & "Example Motion Controls, Inc. 11/2009", MsgBoxStyle.OkOnly, Nothing)
 	End Sub
 	''' <summary>
 	''' This always addresses axis A. If "A" is not in NameList, doXchange reports a name error and
@@ -816,8 +803,6 @@ Partial Friend Class DRADEREX_Term
 		
         EchoOff()
         DoXchDo("A" + Cmd)
-        Exit Sub
-
     End Sub
     ''' <summary>
     ''' This runs until timeout brings RslTimer to zero, so WaitSome(10) is about 1.5 seconds.
@@ -846,24 +831,20 @@ Partial Friend Class DRADEREX_Term
         ' NoShow keeps replies from this sequence off the screen. The whole sequence takes about
         ' 1.2 seconds.
         NoShow = True
-        Xmit(Chr(3))
+        Xmit(Chr(ctrlC))
         Wait(50)
 
         Xmit(Chr(32))
 
         Wait(20)
 
-        Xmit(Chr(3))
+        Xmit(Chr(ctrlC))
 
         Wait(50)
         NoShow = False
 
         SetHeader()
         ClearScreen()
-
-        Exit Sub
-
-
     End Sub
     Private Sub ResetSIN()
         Term.ReadOnly = True
@@ -919,12 +900,12 @@ Partial Friend Class DRADEREX_Term
 
             Case 10
                 Status.Text = "SIN-10 was Found"
-                LedOffColor = &HFF00
+                LedOffColor = GREEN
                 PartyButton.Visible = True
 
             Case 11
                 Status.Text = "SIN-11 was Found"
-                LedOffColor = &HFF00
+                LedOffColor = GREEN
                 PartyButton.Visible = True
                 If SinVersion = 1 Then
                     RecallSin11.Visible = True
@@ -932,7 +913,7 @@ Partial Friend Class DRADEREX_Term
 
             Case Else
                 Status.Text = "NO Intelligent Adapter was Found"
-                LedOffColor = &H80000007
+                LedOffColor = BLACK
                 StartSIN8_button.Visible = True
                 StartSIN9_button.Visible = True
                 SetHeader()
@@ -945,9 +926,6 @@ Partial Friend Class DRADEREX_Term
 
         Term.Focus()
         prn(" Ready")
-
-        Exit Sub
-
     End Sub
     Private Sub SetButtons()
         PartyButton.Visible = False
@@ -957,10 +935,10 @@ Partial Friend Class DRADEREX_Term
 
         Select Case SinType
             Case 10
-                LedOffColor = &HFF00
+                LedOffColor = GREEN
                 PartyButton.Visible = True
             Case 11
-                LedOffColor = &HFF00
+                LedOffColor = GREEN
                 PartyButton.Visible = True
                 If SinVersion = 1 Then
                     RecallSin11.Visible = True
@@ -998,23 +976,23 @@ Partial Friend Class DRADEREX_Term
         Select Case SinType
             Case 8
 
-                Xmit(Chr(10))
+                Xmit(Chr(LF))
 
 
             Case 9
 
 
-                Xmit(Chr(10))
+                Xmit(Chr(LF))
 
             Case 10
 
 
-                Xmit(Chr(13))
+                Xmit(Chr(CR))
 
             Case 11
 
 
-                If Not Scanning Then Xmit(Chr(13))
+                If Not Scanning Then Xmit(Chr(CR))
         End Select
 
         GettingResult = True
@@ -1063,11 +1041,11 @@ Partial Friend Class DRADEREX_Term
 
     End Sub
     Public Sub MLearn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MLearn.Click
-        Xmit("P128" & Chr(13))
+        Xmit("P128" & Chr(CR))
         Xmit(Mid(SMC24Cmds, 1, 1))
         Wait(5)
         Term.Text = ""
-        Xmit(Chr(13))
+        Xmit(Chr(CR))
         Wait(5)
     End Sub
     Public Sub Mevlaro_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Mevlaro.Click
@@ -1141,7 +1119,7 @@ Partial Friend Class DRADEREX_Term
         prn("")
         For k = 1 To Len(NameList)
             Kee = Mid(NameList, k, 1)
-            If (InStr(GoodNames, Kee)) Then
+            If InStr(GoodNames, Kee) Then
 
                 NoShow = True
 
@@ -1211,8 +1189,6 @@ Partial Friend Class DRADEREX_Term
 
         NoShow = False
         LineLen = 0
-        Exit Sub
-
     End Sub
     Private Sub StartParty()
         Dim NLS, NoneMsg As String
@@ -1236,12 +1212,12 @@ Partial Friend Class DRADEREX_Term
             Case 8
                 startSIN8()
                 If Aborting Then Exit Select
-                Xmit(Chr(16))
+                Xmit(Chr(ctrlP))
 
             Case 9
                 NoShow = False
                 RXbuffer = ""
-                Xmit(Chr(10))
+                Xmit(Chr(LF))
                 LightTX()
 
 
@@ -1298,7 +1274,7 @@ Partial Friend Class DRADEREX_Term
         Status.Text = "Names= " & NameList
 
         If NameList = "" Then
-            MsgBox("No controllers were found - Check connections and power" & Chr(13) & Chr(10), MsgBoxStyle.Exclamation, Nothing)
+            MsgBox("No controllers were found - Check connections and power" & vbCrLf, MsgBoxStyle.Exclamation, Nothing)
             Exit Sub
 
         End If
@@ -1306,7 +1282,7 @@ Partial Friend Class DRADEREX_Term
         ' Any "?" in the reply throws the whole list away.
         If InStr(NameList, "?") Then
             'SPEEDUP NOT ALLOWED OR INVALID COMMAND
-            MsgBox("No controllers were found - Check Names " & Chr(13) & Chr(10), MsgBoxStyle.Exclamation, Nothing)
+            MsgBox("No controllers were found - Check Names " & vbCrLf, MsgBoxStyle.Exclamation, Nothing)
             NameList = ""
             Exit Sub
 
@@ -1341,7 +1317,7 @@ Partial Friend Class DRADEREX_Term
         ' The first name after sorting becomes the working axis. PartyLine is set only if it is a
         ' valid letter, which also rules out an empty list.
         WorkingAxis = Microsoft.VisualBasic.Left(NameList, 1)
-        If WorkingAxis <> "" AndAlso ((InStr(GoodNames, WorkingAxis))) Then
+        If WorkingAxis <> "" AndAlso InStr(GoodNames, WorkingAxis) Then
 
             PartyLine = True
 
@@ -1377,14 +1353,14 @@ Partial Friend Class DRADEREX_Term
 
                 Case 10
                     Info = "(SIN-10) all 8 switches must be in the off position"
-                    MsgBox(NoneMsg + Chr(13) & Chr(10), MsgBoxStyle.Exclamation, Nothing)
+                    MsgBox(NoneMsg + vbCrLf, MsgBoxStyle.Exclamation, Nothing)
 
                 Case 11
                     Info = "(SIN-11) Check revision level compatability"
 
             End Select
 
-            MsgBox(NoneMsg + Info + Chr(13) + Chr(10) + "Verify COM port selection and that there are no conflicts such as an internal modem , vbExclamation")
+            MsgBox(NoneMsg + Info + vbCrLf + "Verify COM port selection and that there are no conflicts such as an internal modem , vbExclamation")
             Status.Text = "Off-Line"
         End If
 
@@ -1441,9 +1417,6 @@ Partial Friend Class DRADEREX_Term
 
         TxLED.Visible = True
         RxLED.Visible = True
-
-        Exit Sub
-
     End Sub
     Private Sub DRADEREX_Term_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         On Error Resume Next
@@ -1511,8 +1484,6 @@ Partial Friend Class DRADEREX_Term
         End If
 
         prn("Ready")
-
-        Exit Sub
     End Sub
     Private Sub prn(ByRef txt As String)
         ' The text ends with a line break, so the column tracking is reset after it.
@@ -1526,10 +1497,10 @@ Partial Friend Class DRADEREX_Term
 
         ' Checking the current colour first keeps the per-tick call from repainting and rebuilding
         ' the header every time.
-        If System.Drawing.ColorTranslator.ToOle(Term.BackColor) = 12648447 Then Exit Sub
+        If System.Drawing.ColorTranslator.ToOle(Term.BackColor) = LTYELLOW Then Exit Sub
         RxLED.Visible = True
         TxLED.Visible = True
-        Term.BackColor = System.Drawing.ColorTranslator.FromOle(12648447)
+        Term.BackColor = System.Drawing.ColorTranslator.FromOle(LTYELLOW)
         Term.ForeColor = System.Drawing.Color.Black
 
         SetHeader()
@@ -1538,12 +1509,12 @@ Partial Friend Class DRADEREX_Term
 
     Private Sub BlueScreen()
 
-        If System.Drawing.ColorTranslator.ToOle(Term.BackColor) = -2147483646 Then Exit Sub
+        If System.Drawing.ColorTranslator.ToOle(Term.BackColor) = BLUE Then Exit Sub
         RxLED.Visible = True
         TxLED.Visible = True
 
-        Term.BackColor = System.Drawing.ColorTranslator.FromOle(-2147483646)
-        Term.ForeColor = System.Drawing.ColorTranslator.FromOle(&HFFFFFF)
+        Term.BackColor = System.Drawing.ColorTranslator.FromOle(BLUE)
+        Term.ForeColor = System.Drawing.ColorTranslator.FromOle(WHITE)
         SetHeader()
 
     End Sub
@@ -1834,11 +1805,11 @@ L0:
         ' Escape and Ctrl-C are still sent to the port. They also set Aborting, which ends running
         ' wait loops, and GotCTRL_C, which EchoTimeout_Tick turns into a full reset on its next
         ' tick.
-        If KeyAscii = 27 Then
+        If KeyAscii = ESC Then
             Aborting = True
 
         End If
-        If KeyAscii = 3 Then
+        If KeyAscii = ctrlC Then
             GotCTRL_C = True
         End If
 
@@ -1969,7 +1940,7 @@ L0:
 
 
                         RXbuffer = RXbuffer & Received1
-                        If InStr(RXbuffer, Chr(10)) Then GettingResult = False
+                        If InStr(RXbuffer, Chr(LF)) Then GettingResult = False
 
 
                     Else
@@ -2001,9 +1972,6 @@ L0:
             MSComm1.PortOpen = False
 
         End If
-
-        Exit Sub
-
     End Sub
     Private Sub DRADEREX_Term_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         'This function is executed when the form is first shown.
