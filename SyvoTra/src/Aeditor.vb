@@ -314,7 +314,7 @@ ErrorHandler:
         Editor.Text = AllText 'put the new text in the TextBox
     End Sub
     Private Sub ProcessUpper_Click()
-        Dim SelLoc As Object, SelLen As Integer
+        Dim SelLoc As Integer, SelLen As Integer
 
         SelLoc = Editor.SelectionStart
         SelLen = Editor.SelectionLength

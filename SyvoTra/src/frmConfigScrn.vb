@@ -53,7 +53,7 @@ Friend Class frmConfigScrn
         Info.Text = "Serial Port Settings:" & vbCrLf & "Data Bits = 8" & vbCrLf & "Stop Bits = 1" & vbCrLf & "Parity = None" & vbCrLf & "Handshake = None"
 
 
-        Dim I As Object
+        Dim I As Integer
         Dim A As String
         I = InStr(DRADEREX_Term.MSComm1.Settings, ",")
         A = VB.Left(DRADEREX_Term.MSComm1.Settings, I - 1)
@@ -103,7 +103,7 @@ Friend Class frmConfigScrn
 	''' </summary>
 	Private Function ListComports()
         Dim I As Integer
-        Dim J As Object = 0
+        Dim J As Integer = 0
         lstCommPort.Items.Clear()
 
         On Error Resume Next
@@ -135,12 +135,6 @@ Friend Class frmConfigScrn
     End Function
 	
 	Private Sub OkButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OKButton.Click
-        Dim C_port As Object = Nothing
-        Dim hand As Object = Nothing
-        Dim opt As Object = Nothing
-
-
-
         ' A failing step is skipped, so the result is judged from PortOpen below, not from errors.
         On Error Resume Next
         DRADEREX_Term.RxLED.Visible = False
@@ -165,11 +159,9 @@ Friend Class frmConfigScrn
         DRADEREX_Term.MSComm1.CommPort = Port
 
         Dim CommOpen As Boolean = (DRADEREX_Term.MSComm1.CommPort <> 0)
-        DRADEREX_Term.MSComm1.PortOpen = opt = MSCommLib.HandshakeConstants.comNone
+        DRADEREX_Term.MSComm1.PortOpen = True
         DRADEREX_Term.MSComm1.Settings = lstRate.Text & ",n,8,1"
-        DRADEREX_Term.MSComm1.Handshaking = hand
-
-        C_port.Status.Caption = "COM" & Trim(Str(DRADEREX_Term.MSComm1.CommPort)) & "  " & DRADEREX_Term.MSComm1.Settings
+        DRADEREX_Term.MSComm1.Handshaking = MSCommLib.HandshakeConstants.comNone
 
         CommOpen = DRADEREX_Term.MSComm1.PortOpen
 
